@@ -34,7 +34,7 @@ Public Class Form11
         For Each DriveLetter In IO.Directory.GetLogicalDrives
             ' "C:\" is shown as "C:", so FullPath builds paths like "C:\Books" with the tree's "\"
             ' separator. Image 0 is the closed folder and image 1 the open one.
-            myNode = New TreeNode(DriveLetter.Replace("\", ""), 0, 1)
+            myNode = New TreeNode(DriveLetter.TrimEnd("\"c, "/"c), 0, 1)
             '"ドライブ文字以外は取り除く
             tvFolders.Nodes.Add(myNode)
             If DriveLetter.Substring(0, 1) = "C" Then

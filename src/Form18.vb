@@ -111,7 +111,7 @@ Public Class Form18
             ' The node text is the drive without its backslash, for example "C:". FullPath then
             ' joins child nodes as "C:\Books". Callers append "\" because "C:" alone means the
             ' current directory of drive C, not its root.
-            n = New TreeNode(d.Replace("\", ""), 0, 1)
+            n = New TreeNode(d.TrimEnd("\"c, "/"c), 0, 1)
             tvFolders.Nodes.Add(n)
 
             If d.Substring(0, 1) = "C" Then

@@ -84,7 +84,7 @@ Public Class Form19
         For Each strDrive In DriveNames
             ' The drive name drops its backslash so that the node's FullPath joins with "\" into a
             ' normal path, such as "C:\Data".
-            ParentNode = New TreeNode(strDrive.Replace("\", ""), 0, 1)
+            ParentNode = New TreeNode(strDrive.TrimEnd("\"c, "/"c), 0, 1)
             tvFolders.Nodes.Add(ParentNode)
             If strDrive.Substring(0, 1) = "C" Then
                 tvFolders.SelectedNode = ParentNode

@@ -16,13 +16,13 @@ Partial Public Class Form2
     Private StrCopy As String '切り抜きファイル名
     Private ftype As String 'ブックファイルの種類
     Dim nop As Integer 'ブックファイルのページ数
-    Private TextIndex() As String '目次
-    Private TextText() As String 'テキスト
-    Private TextMemo() As String 'メモ
+    Private TextIndex(20000) As String '目次
+    Private TextText(20000) As String 'テキスト
+    Private TextMemo(20000) As String 'メモ
     ''' <summary>
     ''' Maps a position in IndexList to its page number.
     ''' </summary>
-    Dim PListNo() As Integer
+    Dim PListNo(20000) As Integer
     Dim pno As Integer
     Private EBType As Integer '電子ブックの種類（モード）
     Private bno As Integer '処理ページ番号
@@ -33,6 +33,33 @@ Partial Public Class Form2
     Private delpn As Integer '削除ページ数
     Private delst As Integer '削除ページの並び順
     Private ChCode As String '文字コード
+    ''' <summary>
+    ''' Set before the form loads, as "folder,book name,keywords,mode,type,flag".
+    ''' </summary>
+    Public gsInfo As String
+    Private EBtype1 As Integer
+    Private errc As Integer
+    Private ptype As Integer
+    Private picn As Integer
+    Private gpson As Integer
+    Private copyst As Integer
+    Private nofo As Integer
+    Private nofi As Integer
+    Private stra As String
+    Private strb As String
+    Private foname(1000) As String
+    Private finame(20000) As String
+    Private FullPath As String  '装置名＋フォルダー名+ファイル名
+    Private FullPathIndex As String
+    Private FullPathText As String
+    Private FullPathMemo As String
+    Private OrigPath As String  '切り抜き元の一覧
+    Private intext As String  '修正前文字列
+    Private outtext As String  '修正後文字列
+    Private strlink As String
+    Private TextOrig(20000) As String  '切り抜き元
+    Private delpg(20000) As Integer  '0は削除するページ
+    Private keyw2() As String  'キーワード配列
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click '書き込み
         Button17.Visible = False

@@ -2,7 +2,8 @@ Imports System.IO
 Imports System.Text
 
 ''' <summary>
-''' Looks up and registers variant kanji in C:\ESBN\afc.csv. Each line is one comma-separated group
+''' Looks up and registers variant kanji in afc.csv, in the folder of the user setting AfcFolder
+''' (C:\ESBN unless set in ESBN.exe.config). Each line is one comma-separated group
 ''' of variant forms.
 ''' </summary>
 Public Class Form21
@@ -12,8 +13,8 @@ Public Class Form21
 
     Private Sub Form21_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        AfcFolder = "C:\ESBN"
-        AfcFile = "C:\ESBN\afc.csv"
+        AfcFolder = My.Settings.AfcFolder
+        AfcFile = AfcFolder & "\afc.csv"
         Label1.Visible = False
 
     End Sub
@@ -118,7 +119,7 @@ Public Class Form21
             wFs.Close()
 
         Else
-            ' C:\ESBN must already exist here, because only Button1_Click creates it.
+            ' AfcFolder must already exist here, because only Button1_Click creates it.
             Dim wFs As New System.IO.StreamWriter(AfcFile, _
                            False, Encoding.GetEncoding("shift_jis"))
             strAfc = TextBox1.Text & "," & TextBox2.Text
