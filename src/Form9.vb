@@ -23,7 +23,7 @@ Public Class Form9
         Dim ix, k, qp, pg As Integer
         selectfo2 = TextBox1.Text
         If Not Directory.Exists(selectfo2) Then Directory.CreateDirectory(selectfo2)
-        wary = Split(selectfo2, "\")
+        wary = Split(Replace(selectfo2, "/", "\"), "\")
         outnam = selectfo2 & "\" & wary(UBound(wary))
         ' Pages already in the book keep their numbers; the clipped ones follow them.
         ix = 0
