@@ -85,7 +85,8 @@ Public Class Form11
 
         'フォルダのパスを指定
         Dim DirInfo As New IO.DirectoryInfo(FolderPath & "\")
-        Dim check As String = selectfo
+        ' As in AddSubNodes, the trailing "\" makes a drive node "C:" (or the root "" of "/") its root.
+        Dim check As String = selectfo & "\"
 
         '文字列の確認
         If Not IO.Directory.Exists(check) Then

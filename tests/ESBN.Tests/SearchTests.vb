@@ -1,0 +1,50 @@
+Imports UglyToad.PdfPig.Writer
+
+''' <summary>
+''' The PDF search: Form11 as the start's search command opens it, its results in Form10, one
+''' PDF in Form12.
+''' </summary>
+Public Class SearchTests
+
+    Private Sub WritePdf(file As String, ParamArray pages As String())
+        Dim b As New PdfDocumentBuilder()
+        Dim font = b.AddStandard14Font(UglyToad.PdfPig.Fonts.Standard14Fonts.Standard14Font.Helvetica)
+        For Each text As String In pages
+            b.AddPage(UglyToad.PdfPig.Content.PageSize.A4).AddText(text, 12, New UglyToad.PdfPig.Core.PdfPoint(25, 700), font)
+        Next
+        IO.File.WriteAllBytes(file, b.Build())
+    End Sub
+
+    <Fact>
+    Public Sub SearchListsThePdfsHoldingTheKeywords()
+        Dim folder As String = NewFolder()
+        WritePdf(Path.Combine(folder, "a.pdf"), "nothing here", "alpha and beta")
+        WritePdf(Path.Combine(folder, "b.pdf"), "only alpha")
+        File.WriteAllText(Path.Combine(folder, "c.pdf"), "not a pdf")
+        Dim f11 As Form11 = CType(Global.ESBN.My.MyApplication.StartForm({"search"}), Form11)
+        ' Neither the start, which selects the root, nor the folders below it show a message.
+        Assert.Equal(0, Answer(DialogResult.OK, AddressOf f11.Show))
+        Assert.Equal(0, Answer(DialogResult.OK, Sub() SelectFolder(f11.tvFolders, folder)))
+        f11.CheckedListBox1.SetItemChecked(f11.CheckedListBox1.Items.Count - 1, True)
+        f11.TextBox1.Text = "alpha beta"
+        f11.Button3.PerformClick()
+        Dim f10 As Form10 = Opened(Of Form10)()
+        Dim a As String = f11.CheckedListBox1.Items(f11.CheckedListBox1.Items.Count - 1) & "\a.pdf"
+        Assert.Equal({a}, f10.ListBox1.Items.Cast(Of String)())
+        f10.ListBox1.SelectedIndex = 0
+        Dim f12 As Form12 = Opened(Of Form12)()
+        Assert.Equal({2}, f12.ListBox2.Items.Cast(Of Integer)())
+        Assert.Contains("alpha", f12.TextBox.Text)
+        Assert.Contains("beta", f12.TextBox.Text)
+        f12.Dispose()
+        f10.Dispose()
+
+        f11.RadioButton2.Checked = True
+        f11.Button3.PerformClick()
+        f10 = Opened(Of Form10)()
+        Assert.Equal(2, f10.ListBox1.Items.Count)
+        Assert.Equal("2件のPDFファイルが見つかりました。", f10.Label1.Text)
+        f10.Dispose()
+        f11.Dispose()
+    End Sub
+End Class
