@@ -20,7 +20,7 @@ Friend Module Helpers
         Dim e As Encoding = Encoding.GetEncoding(enc)
         For i As Integer = 1 To index.Length
             If ext = "jpg" Then
-                Using b As New Drawing.Bitmap(8 * i, 8)
+                Using b As New Drawing.Bitmap(8 * i, 4 * name.Length)
                     b.Save(Path.Combine(folder, name & "_" & i & ".jpg"), Drawing.Imaging.ImageFormat.Jpeg)
                 End Using
             Else
