@@ -554,11 +554,11 @@ Public Class Form19
             Dim QQ As Integer
             ' The source Index, Text and Memo files are read in step. ibc1 is the 1-based line
             ' number, which matches the page numbers held in pgn.
+            p1 = ix
             Do While (StreamReader1.EndOfStream = False)
                 instrok = StreamReader1.ReadLine()
                 instrok2 = StreamReader2.ReadLine()
                 instrendpaga = StreamReader3.ReadLine()
-                p1 = ix
                 ' The same skip test is repeated so that only the pages just copied get Index,
                 ' Text and Memo lines.
                 For qp As Integer = 0 To instr4 - 1
