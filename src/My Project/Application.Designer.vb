@@ -16,11 +16,12 @@ Namespace My
         End Sub
 
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = StartForm(Me.CommandLineArgs)
-            If Me.MainForm Is Nothing Then
+            Dim f As Form = StartForm(Me.CommandLineArgs)
+            If f Is Nothing Then
                 MsgBox("ESBN book <folder> <name> [<keywords> [1|2|4]]" & vbCrLf & "ESBN search | merge | rename | variants" & vbCrLf & "ESBN clip <keywords> <folder,book[,folder,book...]> [1|2|4]")
                 End
             End If
+            Me.MainForm = f
         End Sub
 
         ''' <summary>
