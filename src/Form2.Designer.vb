@@ -295,7 +295,7 @@ Partial Class Form2
         'Button8
         '
         Me.Button8.Location = New System.Drawing.Point(350, 36)
-        Me.Button8.Size = New System.Drawing.Size(50, 25)
+        Me.Button8.Size = New System.Drawing.Size(40, 25)
         Me.Button8.Name = "Button8"
         Me.Button8.TabIndex = 14
         Me.Button8.Text = "終了"
