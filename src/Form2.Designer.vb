@@ -380,6 +380,7 @@ Partial Class Form2
         Me.PictureBox2.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox2.Size = New System.Drawing.Size(700, 670)
         Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox2.WaitOnLoad = True
         Me.PictureBox2.Name = "PictureBox2"
         Me.PictureBox2.TabIndex = 24
         '
@@ -398,6 +399,7 @@ Partial Class Form2
         Me.PictureBox1.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox1.Size = New System.Drawing.Size(100, 100)
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.PictureBox1.WaitOnLoad = True
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.TabIndex = 26
         '
