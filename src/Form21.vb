@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text
 
 ''' <summary>
-''' Looks up and registers variant kanji in afc.csv, in the folder of the user setting AfcFolder
+''' Looks up and registers variant kanji in afc.csv, in the folder of the setting AfcFolder
 ''' (C:\ESBN unless set in ESBN.exe.config). Each line is one comma-separated group
 ''' of variant forms.
 ''' </summary>

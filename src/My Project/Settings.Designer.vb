@@ -15,18 +15,16 @@ Namespace My
         End Property
 
         ''' <summary>
-        ''' The folder of Form21's variant list, afc.csv.
+        ''' The folder of Form21's variant list, afc.csv. Application-scoped, so that ESBN.exe.config sets
+        ''' it under Mono too, which reads user-scoped values only from its own per-user file.
         ''' </summary>
-        <Global.System.Configuration.UserScopedSettingAttribute(), _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("C:\ESBN")> _
-        Public Property AfcFolder() As String
+        Public ReadOnly Property AfcFolder() As String
             Get
                 Return CType(Me("AfcFolder"), String)
             End Get
-            Set(ByVal value As String)
-                Me("AfcFolder") = value
-            End Set
         End Property
     End Class
 End Namespace

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The start's commands, and Form21 (variants) with its folder set by the user setting AfcFolder.
+''' The start's commands, and Form21 (variants) with its folder set by the setting AfcFolder.
 ''' </summary>
 Public Class StartTests
 
@@ -27,7 +27,7 @@ Public Class StartTests
     <Fact>
     Public Sub AVariantIsRegisteredAndFoundInTheSetFolder()
         Dim folder As String = Path.Combine(NewFolder(), "afc")
-        Global.ESBN.My.Settings.AfcFolder = folder
+        Global.ESBN.My.Settings("AfcFolder") = folder
         Dim f As Form21 = CType(Start("variants"), Form21)
         f.Show()
         f.TextBox1.Text = "辺"
