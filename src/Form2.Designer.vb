@@ -343,18 +343,18 @@ Partial Class Form2
         'Button16
         '
         Me.Button16.Location = New System.Drawing.Point(605, 36)
-        Me.Button16.Size = New System.Drawing.Size(30, 25)
+        Me.Button16.Size = New System.Drawing.Size(35, 25)
         Me.Button16.Name = "Button16"
         Me.Button16.TabIndex = 20
-        Me.Button16.Text = "－"
+        Me.Button16.Text = "縮小"
         '
         'Button15
         '
         Me.Button15.Location = New System.Drawing.Point(640, 36)
-        Me.Button15.Size = New System.Drawing.Size(30, 25)
+        Me.Button15.Size = New System.Drawing.Size(35, 25)
         Me.Button15.Name = "Button15"
         Me.Button15.TabIndex = 21
-        Me.Button15.Text = "＋"
+        Me.Button15.Text = "拡大"
         '
         'WebBrowser1
         '
