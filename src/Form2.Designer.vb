@@ -96,7 +96,7 @@ Partial Class Form2
         '
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.テキストの出力ToolStripMenuItem, Me.様式の複写ToolStripMenuItem, Me.リンクToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
-        Me.MenuStrip1.Size = New System.Drawing.Size(1200, 24)
+        Me.MenuStrip1.Size = New System.Drawing.Size(1080, 24)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.TabIndex = 0
         '
@@ -190,8 +190,8 @@ Partial Class Form2
         Me.SplitContainer1.Panel2.Controls.Add(Me.Label2)
         Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer1.Location = New System.Drawing.Point(0, 24)
-        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 736)
-        Me.SplitContainer1.SplitterDistance = 700
+        Me.SplitContainer1.Size = New System.Drawing.Size(1080, 696)
+        Me.SplitContainer1.SplitterDistance = 620
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.SplitContainer1.TabIndex = 1
         '
@@ -208,7 +208,7 @@ Partial Class Form2
         Me.Panel1.Controls.Add(Me.Label6)
         Me.Panel1.Controls.Add(Me.Button2)
         Me.Panel1.Controls.Add(Me.TextBox2)
-        Me.Panel1.Location = New System.Drawing.Point(200, 3)
+        Me.Panel1.Location = New System.Drawing.Point(160, 3)
         Me.Panel1.Size = New System.Drawing.Size(300, 31)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.TabIndex = 3
@@ -239,7 +239,7 @@ Partial Class Form2
         '
         'Button4
         '
-        Me.Button4.Location = New System.Drawing.Point(620, 3)
+        Me.Button4.Location = New System.Drawing.Point(540, 3)
         Me.Button4.Size = New System.Drawing.Size(40, 25)
         Me.Button4.Name = "Button4"
         Me.Button4.TabIndex = 7
@@ -247,7 +247,7 @@ Partial Class Form2
         '
         'Button5
         '
-        Me.Button5.Location = New System.Drawing.Point(620, 3)
+        Me.Button5.Location = New System.Drawing.Point(540, 3)
         Me.Button5.Size = New System.Drawing.Size(40, 25)
         Me.Button5.Name = "Button5"
         Me.Button5.TabIndex = 8
@@ -294,7 +294,7 @@ Partial Class Form2
         '
         'Button8
         '
-        Me.Button8.Location = New System.Drawing.Point(350, 36)
+        Me.Button8.Location = New System.Drawing.Point(310, 36)
         Me.Button8.Size = New System.Drawing.Size(40, 25)
         Me.Button8.Name = "Button8"
         Me.Button8.TabIndex = 14
@@ -302,7 +302,7 @@ Partial Class Form2
         '
         'Button11
         '
-        Me.Button11.Location = New System.Drawing.Point(400, 36)
+        Me.Button11.Location = New System.Drawing.Point(360, 36)
         Me.Button11.Size = New System.Drawing.Size(75, 25)
         Me.Button11.Name = "Button11"
         Me.Button11.TabIndex = 15
@@ -310,7 +310,7 @@ Partial Class Form2
         '
         'Button12
         '
-        Me.Button12.Location = New System.Drawing.Point(400, 36)
+        Me.Button12.Location = New System.Drawing.Point(360, 36)
         Me.Button12.Size = New System.Drawing.Size(75, 25)
         Me.Button12.Name = "Button12"
         Me.Button12.TabIndex = 16
@@ -318,7 +318,7 @@ Partial Class Form2
         '
         'CheckBox1
         '
-        Me.CheckBox1.Location = New System.Drawing.Point(510, 40)
+        Me.CheckBox1.Location = New System.Drawing.Point(446, 40)
         Me.CheckBox1.Size = New System.Drawing.Size(48, 16)
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.TabIndex = 17
@@ -326,32 +326,32 @@ Partial Class Form2
         '
         'Button10
         '
-        Me.Button10.Location = New System.Drawing.Point(560, 36)
-        Me.Button10.Size = New System.Drawing.Size(45, 25)
+        Me.Button10.Location = New System.Drawing.Point(496, 36)
+        Me.Button10.Size = New System.Drawing.Size(40, 25)
         Me.Button10.Name = "Button10"
         Me.Button10.TabIndex = 18
         Me.Button10.Text = "本文"
         '
         'Button13
         '
-        Me.Button13.Location = New System.Drawing.Point(560, 36)
-        Me.Button13.Size = New System.Drawing.Size(45, 25)
+        Me.Button13.Location = New System.Drawing.Point(496, 36)
+        Me.Button13.Size = New System.Drawing.Size(40, 25)
         Me.Button13.Name = "Button13"
         Me.Button13.TabIndex = 19
         Me.Button13.Text = "ヘルプ"
         '
         'Button16
         '
-        Me.Button16.Location = New System.Drawing.Point(605, 36)
-        Me.Button16.Size = New System.Drawing.Size(35, 25)
+        Me.Button16.Location = New System.Drawing.Point(525, 36)
+        Me.Button16.Size = New System.Drawing.Size(30, 25)
         Me.Button16.Name = "Button16"
         Me.Button16.TabIndex = 20
         Me.Button16.Text = "縮小"
         '
         'Button15
         '
-        Me.Button15.Location = New System.Drawing.Point(640, 36)
-        Me.Button15.Size = New System.Drawing.Size(35, 25)
+        Me.Button15.Location = New System.Drawing.Point(560, 36)
+        Me.Button15.Size = New System.Drawing.Size(30, 25)
         Me.Button15.Name = "Button15"
         Me.Button15.TabIndex = 21
         Me.Button15.Text = "拡大"
@@ -359,7 +359,7 @@ Partial Class Form2
         'WebBrowser1
         '
         Me.WebBrowser1.Location = New System.Drawing.Point(0, 66)
-        Me.WebBrowser1.Size = New System.Drawing.Size(700, 670)
+        Me.WebBrowser1.Size = New System.Drawing.Size(620, 630)
         Me.WebBrowser1.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.WebBrowser1.MinimumSize = New System.Drawing.Size(20, 20)
         Me.WebBrowser1.Name = "WebBrowser1"
@@ -369,7 +369,7 @@ Partial Class Form2
         '
         Me.Panel2.Controls.Add(Me.PictureBox2)
         Me.Panel2.Location = New System.Drawing.Point(0, 66)
-        Me.Panel2.Size = New System.Drawing.Size(700, 670)
+        Me.Panel2.Size = New System.Drawing.Size(620, 630)
         Me.Panel2.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.Panel2.Name = "Panel2"
         Me.Panel2.TabIndex = 23
@@ -378,7 +378,7 @@ Partial Class Form2
         '
         Me.PictureBox2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PictureBox2.Location = New System.Drawing.Point(0, 0)
-        Me.PictureBox2.Size = New System.Drawing.Size(700, 670)
+        Me.PictureBox2.Size = New System.Drawing.Size(620, 630)
         Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.PictureBox2.WaitOnLoad = True
         Me.PictureBox2.Name = "PictureBox2"
@@ -388,7 +388,7 @@ Partial Class Form2
         '
         Me.Panel3.Controls.Add(Me.PictureBox1)
         Me.Panel3.Location = New System.Drawing.Point(0, 66)
-        Me.Panel3.Size = New System.Drawing.Size(700, 670)
+        Me.Panel3.Size = New System.Drawing.Size(620, 630)
         Me.Panel3.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.Panel3.AutoScroll = True
         Me.Panel3.Name = "Panel3"
@@ -406,14 +406,14 @@ Partial Class Form2
         'Label2
         '
         Me.Label2.Location = New System.Drawing.Point(3, 3)
-        Me.Label2.Size = New System.Drawing.Size(400, 12)
+        Me.Label2.Size = New System.Drawing.Size(380, 12)
         Me.Label2.Name = "Label2"
         Me.Label2.TabIndex = 27
         Me.Label2.Text = "Label2"
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(410, 3)
+        Me.Label3.Location = New System.Drawing.Point(390, 3)
         Me.Label3.Size = New System.Drawing.Size(60, 12)
         Me.Label3.Name = "Label3"
         Me.Label3.TabIndex = 28
@@ -430,13 +430,13 @@ Partial Class Form2
         'TextBox1
         '
         Me.TextBox1.Location = New System.Drawing.Point(60, 22)
-        Me.TextBox1.Size = New System.Drawing.Size(150, 19)
+        Me.TextBox1.Size = New System.Drawing.Size(140, 19)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.TabIndex = 30
         '
         'RadioButton1
         '
-        Me.RadioButton1.Location = New System.Drawing.Point(215, 22)
+        Me.RadioButton1.Location = New System.Drawing.Point(205, 22)
         Me.RadioButton1.Size = New System.Drawing.Size(45, 16)
         Me.RadioButton1.Checked = True
         Me.RadioButton1.Name = "RadioButton1"
@@ -445,7 +445,7 @@ Partial Class Form2
         '
         'RadioButton2
         '
-        Me.RadioButton2.Location = New System.Drawing.Point(260, 22)
+        Me.RadioButton2.Location = New System.Drawing.Point(250, 22)
         Me.RadioButton2.Size = New System.Drawing.Size(40, 16)
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.TabIndex = 32
@@ -453,7 +453,7 @@ Partial Class Form2
         '
         'RadioButton6
         '
-        Me.RadioButton6.Location = New System.Drawing.Point(300, 22)
+        Me.RadioButton6.Location = New System.Drawing.Point(290, 22)
         Me.RadioButton6.Size = New System.Drawing.Size(50, 16)
         Me.RadioButton6.Name = "RadioButton6"
         Me.RadioButton6.TabIndex = 33
@@ -461,8 +461,8 @@ Partial Class Form2
         '
         'ListBox3
         '
-        Me.ListBox3.Location = New System.Drawing.Point(380, 20)
-        Me.ListBox3.Size = New System.Drawing.Size(110, 28)
+        Me.ListBox3.Location = New System.Drawing.Point(345, 20)
+        Me.ListBox3.Size = New System.Drawing.Size(105, 28)
         Me.ListBox3.ItemHeight = 12
         Me.ListBox3.Name = "ListBox3"
         Me.ListBox3.TabIndex = 34
@@ -513,46 +513,46 @@ Partial Class Form2
         'ListBox1
         '
         Me.ListBox1.Items.AddRange(New Object() {"目次", "本文"})
-        Me.ListBox1.Location = New System.Drawing.Point(210, 50)
-        Me.ListBox1.Size = New System.Drawing.Size(80, 28)
+        Me.ListBox1.Location = New System.Drawing.Point(205, 50)
+        Me.ListBox1.Size = New System.Drawing.Size(70, 28)
         Me.ListBox1.ItemHeight = 12
         Me.ListBox1.Name = "ListBox1"
         Me.ListBox1.TabIndex = 40
         '
         'CheckBox2
         '
-        Me.CheckBox2.Location = New System.Drawing.Point(300, 54)
-        Me.CheckBox2.Size = New System.Drawing.Size(60, 16)
+        Me.CheckBox2.Location = New System.Drawing.Point(280, 54)
+        Me.CheckBox2.Size = New System.Drawing.Size(55, 16)
         Me.CheckBox2.Name = "CheckBox2"
         Me.CheckBox2.TabIndex = 41
         Me.CheckBox2.Text = "連続"
         '
         'CheckBox3
         '
-        Me.CheckBox3.Location = New System.Drawing.Point(365, 54)
-        Me.CheckBox3.Size = New System.Drawing.Size(60, 16)
+        Me.CheckBox3.Location = New System.Drawing.Point(335, 54)
+        Me.CheckBox3.Size = New System.Drawing.Size(55, 16)
         Me.CheckBox3.Name = "CheckBox3"
         Me.CheckBox3.TabIndex = 42
         Me.CheckBox3.Text = "原寸"
         '
         'TextBox5
         '
-        Me.TextBox5.Location = New System.Drawing.Point(430, 52)
-        Me.TextBox5.Size = New System.Drawing.Size(60, 19)
+        Me.TextBox5.Location = New System.Drawing.Point(395, 52)
+        Me.TextBox5.Size = New System.Drawing.Size(55, 19)
         Me.TextBox5.Name = "TextBox5"
         Me.TextBox5.TabIndex = 43
         '
         'IndexList
         '
         Me.IndexList.Location = New System.Drawing.Point(3, 82)
-        Me.IndexList.Size = New System.Drawing.Size(300, 124)
+        Me.IndexList.Size = New System.Drawing.Size(270, 124)
         Me.IndexList.ItemHeight = 12
         Me.IndexList.Name = "IndexList"
         Me.IndexList.TabIndex = 44
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(310, 82)
+        Me.Label1.Location = New System.Drawing.Point(280, 82)
         Me.Label1.Size = New System.Drawing.Size(80, 12)
         Me.Label1.Name = "Label1"
         Me.Label1.TabIndex = 45
@@ -560,7 +560,7 @@ Partial Class Form2
         '
         'ListBox2
         '
-        Me.ListBox2.Location = New System.Drawing.Point(310, 96)
+        Me.ListBox2.Location = New System.Drawing.Point(280, 96)
         Me.ListBox2.Size = New System.Drawing.Size(80, 112)
         Me.ListBox2.ItemHeight = 12
         Me.ListBox2.Name = "ListBox2"
@@ -568,8 +568,8 @@ Partial Class Form2
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(400, 82)
-        Me.Label5.Size = New System.Drawing.Size(90, 12)
+        Me.Label5.Location = New System.Drawing.Point(365, 82)
+        Me.Label5.Size = New System.Drawing.Size(85, 12)
         Me.Label5.Name = "Label5"
         Me.Label5.TabIndex = 47
         Me.Label5.Text = "Label5"
@@ -577,7 +577,7 @@ Partial Class Form2
         'IndexBox
         '
         Me.IndexBox.Location = New System.Drawing.Point(3, 212)
-        Me.IndexBox.Size = New System.Drawing.Size(490, 50)
+        Me.IndexBox.Size = New System.Drawing.Size(450, 50)
         Me.IndexBox.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.IndexBox.Name = "IndexBox"
         Me.IndexBox.TabIndex = 48
@@ -585,14 +585,14 @@ Partial Class Form2
         'TextBox
         '
         Me.TextBox.Location = New System.Drawing.Point(3, 266)
-        Me.TextBox.Size = New System.Drawing.Size(490, 330)
+        Me.TextBox.Size = New System.Drawing.Size(450, 290)
         Me.TextBox.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.TextBox.Name = "TextBox"
         Me.TextBox.TabIndex = 49
         '
         'Button6
         '
-        Me.Button6.Location = New System.Drawing.Point(205, 600)
+        Me.Button6.Location = New System.Drawing.Point(185, 560)
         Me.Button6.Size = New System.Drawing.Size(80, 25)
         Me.Button6.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left
         Me.Button6.Name = "Button6"
@@ -601,7 +601,7 @@ Partial Class Form2
         '
         'Button17
         '
-        Me.Button17.Location = New System.Drawing.Point(400, 600)
+        Me.Button17.Location = New System.Drawing.Point(360, 560)
         Me.Button17.Size = New System.Drawing.Size(80, 25)
         Me.Button17.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left
         Me.Button17.Name = "Button17"
@@ -610,8 +610,8 @@ Partial Class Form2
         '
         'MemoBox
         '
-        Me.MemoBox.Location = New System.Drawing.Point(3, 630)
-        Me.MemoBox.Size = New System.Drawing.Size(490, 100)
+        Me.MemoBox.Location = New System.Drawing.Point(3, 590)
+        Me.MemoBox.Size = New System.Drawing.Size(450, 100)
         Me.MemoBox.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.MemoBox.Name = "MemoBox"
         Me.MemoBox.TabIndex = 52
@@ -620,7 +620,7 @@ Partial Class Form2
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1200, 760)
+        Me.ClientSize = New System.Drawing.Size(1080, 720)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Controls.Add(Me.MenuStrip1)
         Me.MainMenuStrip = Me.MenuStrip1
