@@ -49,9 +49,10 @@ Public Class BookTests
         f.Button6.PerformClick()
         Assert.Equal({"1&新しい本文&二行目&", "2&朝に町を出た&山を越えた&", "3&海が見えた&"}, Lines(Path.Combine(folder, "Sample_Text.txt"), "euc-jp"))
         Assert.Equal({"1&", "2&メモ新&", "3&メモ三&"}, Lines(Path.Combine(folder, "Sample_Memo.txt"), "euc-jp"))
-        ' A page shown again shows what was written, and writing it unchanged keeps the line.
+        ' Two lines typed in a box are written as the two fields they were read from.
         f.IndexList.SelectedIndex = 1
-        f.TextBox.Text = f.TextBox.Text
+        f.IndexBox.Text = "第一章" & vbCrLf & "旅立ち"
+        f.TextBox.Text = "朝に町を出た" & vbLf & "山を越えた"
         f.Button6.PerformClick()
         Assert.Equal("2&第一章&旅立ち&", Lines(Path.Combine(folder, "Sample_Index.txt"), "euc-jp")(1))
         Assert.Equal("2&朝に町を出た&山を越えた&", Lines(Path.Combine(folder, "Sample_Text.txt"), "euc-jp")(1))
