@@ -11,6 +11,10 @@ Public Class Form10
     Public gsInfo As String
     Private keyw2() As String  'キーワード配列
     Private andor As String
+    ''' <summary>
+    ''' The page texts of each PDF in ListBox1, in the same order.
+    ''' </summary>
+    Private pdfpages As New List(Of String())
 
     Private Sub Form10_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Spct(), pt() As String
@@ -34,6 +38,7 @@ Public Class Form10
                     Next
                     If nx = nokey Or (andor = "or" And nx > 0) Then
                         ListBox1.Items.Add(Spct(i + 1))
+                        pdfpages.Add(pt)
                         Exit For
                     End If
                 Next
@@ -69,7 +74,7 @@ Public Class Form10
         Dim pt() As String
         Dim i As Integer
         If ListBox1.SelectedIndex < 0 Then Exit Sub
-        pt = PdfText(ListBox1.Text)
+        pt = pdfpages(ListBox1.SelectedIndex)
         Dim f12 As New Form12
         For i = 1 To UBound(pt)
             f12.TextText(i) = pt(i)
