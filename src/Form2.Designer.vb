@@ -231,6 +231,7 @@ Partial Class Form2
         '
         'Label6
         '
+        Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(115, 8)
         Me.Label6.Size = New System.Drawing.Size(120, 12)
         Me.Label6.Name = "Label6"
@@ -271,6 +272,7 @@ Partial Class Form2
         '
         'Label7
         '
+        Me.Label7.AutoSize = True
         Me.Label7.Location = New System.Drawing.Point(70, 41)
         Me.Label7.Size = New System.Drawing.Size(30, 12)
         Me.Label7.Name = "Label7"
@@ -400,11 +402,13 @@ Partial Class Form2
         Me.PictureBox1.Size = New System.Drawing.Size(100, 100)
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.PictureBox1.WaitOnLoad = True
+        Me.PictureBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.TabIndex = 26
         '
         'Label2
         '
+        Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(3, 3)
         Me.Label2.Size = New System.Drawing.Size(380, 12)
         Me.Label2.Name = "Label2"
@@ -413,6 +417,7 @@ Partial Class Form2
         '
         'Label3
         '
+        Me.Label3.AutoSize = True
         Me.Label3.Location = New System.Drawing.Point(390, 3)
         Me.Label3.Size = New System.Drawing.Size(60, 12)
         Me.Label3.Name = "Label3"
@@ -421,6 +426,7 @@ Partial Class Form2
         '
         'Label4
         '
+        Me.Label4.AutoSize = True
         Me.Label4.Location = New System.Drawing.Point(3, 25)
         Me.Label4.Size = New System.Drawing.Size(55, 12)
         Me.Label4.Name = "Label4"
@@ -461,9 +467,9 @@ Partial Class Form2
         '
         'ListBox3
         '
-        Me.ListBox3.Location = New System.Drawing.Point(345, 20)
-        Me.ListBox3.Size = New System.Drawing.Size(105, 28)
-        Me.ListBox3.ItemHeight = 12
+        Me.ListBox3.Location = New System.Drawing.Point(345, 18)
+        Me.ListBox3.Size = New System.Drawing.Size(105, 36)
+        Me.ListBox3.ItemHeight = 16
         Me.ListBox3.Name = "ListBox3"
         Me.ListBox3.TabIndex = 34
         '
@@ -479,7 +485,7 @@ Partial Class Form2
         '
         'RadioButton3
         '
-        Me.RadioButton3.Location = New System.Drawing.Point(0, 13)
+        Me.RadioButton3.Location = New System.Drawing.Point(4, 12)
         Me.RadioButton3.Size = New System.Drawing.Size(46, 16)
         Me.RadioButton3.Checked = True
         Me.RadioButton3.Name = "RadioButton3"
@@ -515,7 +521,6 @@ Partial Class Form2
         Me.ListBox1.Items.AddRange(New Object() {"目次", "本文"})
         Me.ListBox1.Location = New System.Drawing.Point(205, 50)
         Me.ListBox1.Size = New System.Drawing.Size(70, 28)
-        Me.ListBox1.ItemHeight = 12
         Me.ListBox1.Name = "ListBox1"
         Me.ListBox1.TabIndex = 40
         '
@@ -546,12 +551,13 @@ Partial Class Form2
         '
         Me.IndexList.Location = New System.Drawing.Point(3, 82)
         Me.IndexList.Size = New System.Drawing.Size(270, 124)
-        Me.IndexList.ItemHeight = 12
+        Me.IndexList.ItemHeight = 16
         Me.IndexList.Name = "IndexList"
         Me.IndexList.TabIndex = 44
         '
         'Label1
         '
+        Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(280, 82)
         Me.Label1.Size = New System.Drawing.Size(80, 12)
         Me.Label1.Name = "Label1"
@@ -562,12 +568,12 @@ Partial Class Form2
         '
         Me.ListBox2.Location = New System.Drawing.Point(280, 96)
         Me.ListBox2.Size = New System.Drawing.Size(80, 112)
-        Me.ListBox2.ItemHeight = 12
         Me.ListBox2.Name = "ListBox2"
         Me.ListBox2.TabIndex = 46
         '
         'Label5
         '
+        Me.Label5.AutoSize = True
         Me.Label5.Location = New System.Drawing.Point(365, 82)
         Me.Label5.Size = New System.Drawing.Size(85, 12)
         Me.Label5.Name = "Label5"
