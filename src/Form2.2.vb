@@ -255,9 +255,7 @@ Partial Public Class Form2
         ' Commits the on-screen page to the arrays before the save prompts, so a save made from
         ' here includes it.
         pno = TextBox2.Text
-        TextIndex(pno) = pno & "&" & IndexBox.Text & "&"
-        TextText(pno) = pno & "&" & TextBox.Text & "&"
-        TextMemo(pno) = pno & "&" & MemoBox.Text & "&"
+        StorePage()
         Dim WC2 As MsgBoxResult
         ' Pages are deleted only when delst is 1 and there is something to delete.
         If delst = 1 And delpn > 0 Then

@@ -33,6 +33,10 @@ Public Class BookTests
         Assert.Equal("海が見えた", f.TextBox.Text)
         f.前にWToolStripMenuItem.PerformClick()
         Assert.Equal("2", f.TextBox2.Text)
+        ' A page number out of range is refused and the shown page's number comes back.
+        f.TextBox2.Text = "99"
+        f.Button2.PerformClick()
+        Assert.Equal("2", f.TextBox2.Text)
         f.IndexList.SelectedIndex = 0
         Assert.Equal("1", f.TextBox2.Text)
         Assert.Equal("表紙の本文", f.TextBox.Text)
@@ -77,13 +81,18 @@ Public Class BookTests
     <Fact>
     Public Sub AChangedEncodingReloadsTheBook()
         Dim folder As String = NewFolder()
-        WriteBook(folder, "Kana", "jpg", "shift_jis", {"かな"}, {"ひらがな"}, {"メモ"})
+        WriteBook(folder, "Kana", "jpg", "shift_jis", {"かな", "カナ"}, {"ひらがな", "カタカナ"}, {"メモ", "メモ2"})
         Dim f As Form2 = OpenBook(folder, "Kana")
         Assert.NotEqual("ひらがな", f.TextBox.Text)
+        f.Button3.PerformClick()
         f.ListBox3.SelectedItem = "shift_jis"
         f.Button6.PerformClick()
-        Assert.Equal("ひらがな", f.TextBox.Text)
-        Assert.Equal({"1:かな"}, f.IndexList.Items.Cast(Of String)())
+        Assert.Equal({"1", "ひらがな"}, {f.TextBox2.Text, f.TextBox.Text})
+        Assert.Equal({"1:かな", "2:カナ"}, f.IndexList.Items.Cast(Of String)())
+        ' The reload shows page 1, so an edit written now goes to page 1.
+        f.MemoBox.Text = "新メモ"
+        f.Button6.PerformClick()
+        Assert.Equal({"1&新メモ&", "2&メモ2&"}, Lines(Path.Combine(folder, "Kana_Memo.txt")))
         f.Dispose()
     End Sub
 
@@ -153,6 +162,10 @@ Public Class BookTests
         f.IndexList.SelectedIndex = 1
         Assert.Equal({"text b", "memo b"}, {f.TextBox.Text, f.MemoBox.Text})
         Assert.True(f.Panel2.Visible)
+        ' An edit saved on exit keeps the page's file name as its first field.
+        f.MemoBox.Text = "memo new"
+        Assert.Equal(1, Answer(DialogResult.Yes, AddressOf f.Button8.PerformClick))
+        Assert.Equal({"a.jpg&memo a&", "b.jpg&memo new&"}, Lines(Path.Combine(folder, "Photo_Memo.txt")))
         f.Dispose()
     End Sub
 End Class
