@@ -248,6 +248,7 @@ Partial Public Class Form2
                 ng3.instr3 = Label3.Text
                 ng3.instr4 = nccopy
                 ng3.instr5 = StrCopy
+                ng3.instr6 = ChCode
                 ' Show is modeless, so the exit steps below run without waiting for Form9.
                 ng3.Show()
             End If

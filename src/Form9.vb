@@ -4,7 +4,9 @@ Imports System.Text
 ''' <summary>
 ''' Saves the pages clipped in Form2 as a clipping book in the folder of TextBox1, named after the
 ''' folder's last part, as Form19.Scrapbook adds pages: the page files after the pages already in
-''' the book, their origins in NAME_Orig.txt, and their Index, Text and Memo lines.
+''' the book, their origins in NAME_Orig.txt, and their Index, Text and Memo lines. The source
+''' lists are read in the encoding Form2 read the book with; the clipping book is written in
+''' Shift-JIS, as Form19 writes it.
 ''' </summary>
 Public Class Form9
     Public instr1 As String '書籍名
@@ -12,6 +14,7 @@ Public Class Form9
     Public instr3 As String 'ファイルの種類
     Public instr4 As String '切り抜き枚数
     Public instr5 As String '切り抜いた頁番号（カンマ区切り）
+    Public instr6 As String '切り抜き元の文字コード
 
     Private Sub Form9_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label2.Visible = False
@@ -30,9 +33,9 @@ Public Class Form9
         If File.Exists(outnam & "_Orig.txt") Then
             ix = File.ReadAllLines(outnam & "_Orig.txt", Encoding.GetEncoding("Shift-JIS")).Length
         End If
-        idx = File.ReadAllLines(instr2 & "_Index.txt", Encoding.GetEncoding("Shift-JIS"))
-        txt = File.ReadAllLines(instr2 & "_Text.txt", Encoding.GetEncoding("Shift-JIS"))
-        mem = File.ReadAllLines(instr2 & "_Memo.txt", Encoding.GetEncoding("Shift-JIS"))
+        idx = File.ReadAllLines(instr2 & "_Index.txt", Encoding.GetEncoding(instr6))
+        txt = File.ReadAllLines(instr2 & "_Text.txt", Encoding.GetEncoding(instr6))
+        mem = File.ReadAllLines(instr2 & "_Memo.txt", Encoding.GetEncoding(instr6))
         Dim sw0 As New StreamWriter(outnam & "_Orig.txt", True, Encoding.GetEncoding("shift_jis"))
         Dim sw1 As New StreamWriter(outnam & "_Index.txt", True, Encoding.GetEncoding("shift_jis"))
         Dim sw2 As New StreamWriter(outnam & "_Text.txt", True, Encoding.GetEncoding("shift_jis"))

@@ -21,7 +21,7 @@ Public Class ClipSaveTests
     <Fact>
     Public Sub ClippedPagesMakeAndExtendAClippingBook()
         Dim book As String = NewFolder()
-        WriteBook(book, "Sample", "jpg", "shift_jis", {"表紙", "第一章", "第二章"}, {"本文一", "本文二", "本文三"}, {"", "メモ二", "メモ三"})
+        WriteBook(book, "Sample", "jpg", "euc-jp", {"表紙", "第一章", "第二章"}, {"本文一", "本文二", "本文三"}, {"", "メモ二", "メモ三"})
         Dim target As String = Path.Combine(NewFolder(), "Scrap")
         ClipAndSave(book, {1, 3}, target)
         Dim scrap As String = Path.Combine(target, "Scrap")
@@ -31,9 +31,13 @@ Public Class ClipSaveTests
         Assert.Equal({"1&Sample：1&本文一&", "2&Sample：3&本文三&"}, Lines(scrap & "_Text.txt"))
         Assert.Equal({"1&Sample：1&", "2&Sample：3&メモ三&"}, Lines(scrap & "_Memo.txt"))
 
-        ClipAndSave(book, {2}, target)
-        Assert.Equal(File.ReadAllBytes(Path.Combine(book, "Sample_2.jpg")), File.ReadAllBytes(scrap & "_3.jpg"))
-        Assert.Equal("3&Sample：2&本文二&", Lines(scrap & "_Text.txt")(2))
+        ' A page of a Shift-JIS book lands in the same book, readable in the same encoding.
+        Dim book2 As String = NewFolder()
+        WriteBook(book2, "Sample", "jpg", "shift_jis", {"序"}, {"第一の本文"}, {"メモ"})
+        ClipAndSave(book2, {1}, target)
+        Assert.Equal(File.ReadAllBytes(Path.Combine(book2, "Sample_1.jpg")), File.ReadAllBytes(scrap & "_3.jpg"))
+        Assert.Equal("3&Sample：1&第一の本文&", Lines(scrap & "_Text.txt")(2))
+        Assert.Equal("3&Sample：1&メモ&", Lines(scrap & "_Memo.txt")(2))
 
         ' The clipping book opens in delete mode with its pages and texts.
         Dim f As Form2 = OpenBook(target, "Scrap")
