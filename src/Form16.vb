@@ -60,6 +60,9 @@ Public Class Form16
         Label15.Visible = False
         Label13.Visible = True
         TextBox3.Visible = False
+        ' No book is chosen yet, as when the trees' first select clears them.
+        Label12.Text = ""
+        Label13.Text = ""
         '************************************************************************
         ' ドライブの一覧を取得する
         '************************************************************************

@@ -43,6 +43,20 @@ Public Class MergeTests
     End Sub
 
     <Fact>
+    Public Sub NoTargetChosenIsAskedForAndNothingIsWritten()
+        Dim before As String() = Lines(Path.Combine(dest, "Dest_Index.txt"))
+        Dim f As Form16 = CType(Global.ESBN.My.MyApplication.StartForm({"merge"}), Form16)
+        f.Show()
+        SelectFolder(f.TreeView1, src)
+        Assert.Equal(1, Answer(DialogResult.OK, AddressOf f.Button1.PerformClick))
+        Assert.Equal(Drawing.Color.Red, f.Label5.ForeColor)
+        Assert.False(f.IsDisposed)
+        Assert.Equal(before, Lines(Path.Combine(dest, "Dest_Index.txt")))
+        Assert.Equal(5, Directory.GetFiles(dest).Length)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub InsertPutsThePagesAfterTheGivenPage()
         Merge("1")
         Assert.Equal({"Dest_1", "Src_1", "Src_2", "Src_3", "Dest_2"}, DestPages())
