@@ -19,14 +19,19 @@ Public Class BookTests
         Assert.Equal({"1:表紙", "2:第一章"}, f.IndexList.Items.Cast(Of String)())
         Assert.Equal(ext = "jpg", f.Panel2.Visible)
         Assert.Equal(ext = "pdf", f.WebBrowser1.Visible)
+        ' 原寸 shows a jpg page at its own size; a pdf page has no image for it.
+        f.CheckBox3.Checked = True
+        Assert.Equal(ext = "jpg", f.Panel3.Visible)
         f.Dispose()
     End Sub
 
     <Fact>
     Public Sub PagesMoveByButtonMenuAndIndex()
         Dim f As Form2 = OpenBook(SampleBook("jpg"), "Sample")
+        f.CheckBox3.Checked = True
         f.Button3.PerformClick()
         Assert.Equal("2", f.TextBox2.Text)
+        Assert.Equal(16, f.PictureBox1.Image.Width)
         Assert.Equal({"第一章", "旅立ち"}, f.IndexBox.Lines)
         Assert.Equal("メモ二", f.MemoBox.Text)
         f.最終頁にToolStripMenuItem.PerformClick()
