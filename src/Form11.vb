@@ -8,8 +8,8 @@ Public Class Form11
     Dim Sorter As FileSorter
     Dim stra As String, strb As String, selectfo As String
     ''' <summary>
-    ''' Fixed capacities are indices 0 to 1000 for folders per level and 0 to 20000 for files per
-    ''' folder. Going past them raises IndexOutOfRangeException.
+    ''' foname and foname2 start at indices 0 to 1000 for folders per level and finame at 0 to 20000
+    ''' for files per folder; they grow when a level or a folder holds more.
     ''' </summary>
     Dim foname(1000) As String, foname2(1000) As String, finame(20000) As String, checkfo(1000) As String, fo2(1000) As String
     Dim ebname(20000) As String, ebfo(20000) As String
@@ -102,6 +102,7 @@ Public Class Form11
             '隠しフォルダも取得する
             For Each sdirInfo In DirInfo.GetDirectories
                 stra = stra & sdirInfo.Name & "&"
+                If nofo > UBound(foname) Then ReDim Preserve foname(2 * nofo)
                 foname(nofo) = sdirInfo.Name
                 nofo = nofo + 1
 
@@ -113,6 +114,7 @@ Public Class Form11
             Dim fileInfo As System.IO.FileInfo
             For Each fileInfo In DirInfo.GetFiles
                 strb = strb & fileInfo.Name & "&"
+                If nofi > UBound(finame) Then ReDim Preserve finame(2 * nofi)
                 finame(nofi) = fileInfo.Name
                 nofi = nofi + 1
 
@@ -196,8 +198,9 @@ Public Class Form11
                 If ierr >= 1 Or ierr3 >= 1 Then
                     checkPDF = selectfo & "\" & finame(i)
                     ' nopdf accumulates over every scanned folder. strnam is filled from index 1
-                    ' and holds at most 5000 paths.
+                    ' and grows past its first 5000 paths.
                     nopdf = nopdf + 1
+                    If nopdf > UBound(strnam) Then ReDim Preserve strnam(2 * nopdf)
                     strnam(nopdf) = checkPDF
                 End If
             Next
@@ -216,7 +219,8 @@ Public Class Form11
         For Each sdirInfo In DirInfo.GetDirectories
             stra = stra & sdirInfo.Name & "&"
             ' The caller resets nofo to 0 before each level, so the children of all sibling
-            ' folders are appended one after another.
+            ' folders are appended one after another. One slot more stays free for the copy back.
+            If nofo >= UBound(foname2) Then ReDim Preserve foname2(2 * nofo)
             foname2(nofo) = selectfo & "\" & sdirInfo.Name
             nofo = nofo + 1
 
@@ -226,6 +230,7 @@ Public Class Form11
         Dim fileInfo As System.IO.FileInfo
         For Each fileInfo In DirInfo.GetFiles
             strb = strb & fileInfo.Name & "&"
+            If nofi > UBound(finame) Then ReDim Preserve finame(2 * nofi)
             finame(nofi) = fileInfo.Name
             nofi = nofi + 1
 
@@ -269,7 +274,7 @@ Public Class Form11
 
         checkMemo = selectfo & "\" & EBnam & "_Memo.txt"
         Dim FileStream3 As System.IO.StreamReader
-        FileStream3 = New System.IO.StreamReader(checkText, System.Text.Encoding.GetEncoding("Shift-JIS"))
+        FileStream3 = New System.IO.StreamReader(checkMemo, System.Text.Encoding.GetEncoding("Shift-JIS"))
 
 
         Dim strMemo As String
@@ -330,7 +335,11 @@ Public Class Form11
             checkfo(icn) = selectfo
         End If
         icn = icn + 1
-        ListFolderItems(e.Node.FullPath)
+        ' A folder the account may not read lists nothing.
+        Try
+            ListFolderItems(e.Node.FullPath)
+        Catch ex As UnauthorizedAccessException
+        End Try
 
 
     End Sub
@@ -369,19 +378,19 @@ Public Class Form11
 
                 '検索キーのチェック
                 sbs = TextBox1.Text
-                ' This is checked per folder, so an empty box repeats the message for each checked
-                ' folder and the results window still opens.
-                If sbs = "" Then
+                ' A box without a keyword is reported once, and nothing is searched.
+                If sbs.Trim(" "c, "　"c, ","c) = "" Then
                     MsgBox("キーワードが入力されていません")
+                    Exit Sub
 
                 Else
                     ' Half-width spaces, full-width spaces and commas all separate keywords. For
-                    ' example, "history novel" gives noi = 1 and nokey = 2. Three separators in a
-                    ' row still leave one empty keyword.
+                    ' example, "history novel" gives noi = 1 and nokey = 2. The empty keywords that
+                    ' separators around or in a row leave are dropped.
                     sbs = Replace(sbs, " ", ",")
                     sbs = Replace(sbs, "　", ",")
                     sbs = Replace(sbs, ",,", ",")
-                    keyw2 = Split(sbs, ",")
+                    keyw2 = Split(sbs, ",").Where(Function(kw) kw <> "").ToArray()
                     noi = UBound(keyw2)
                     nokey = noi + 1
 
@@ -396,6 +405,7 @@ Public Class Form11
                     '隠しフォルダも取得する
                     For Each sdirInfo In DirInfo.GetDirectories
                         stra = stra & sdirInfo.Name & "&"
+                        If nofo > UBound(foname) Then ReDim Preserve foname(2 * nofo)
                         foname(nofo) = selectfo & "\" & sdirInfo.Name
                         nofo = nofo + 1
 
@@ -405,6 +415,7 @@ Public Class Form11
                     Dim fileInfo As System.IO.FileInfo
                     For Each fileInfo In DirInfo.GetFiles
                         strb = strb & fileInfo.Name & "&"
+                        If nofi > UBound(finame) Then ReDim Preserve finame(2 * nofi)
                         finame(nofi) = fileInfo.Name
                         nofi = nofi + 1
 
@@ -429,7 +440,11 @@ DoFourder:
                             ' its whole subtree, so "C:\Books\Windows Tips" is skipped too.
                             k = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users")
                             If k < 1 Then
-                                CheckSubFolider()
+                                ' A subfolder the account may not read is passed over with its subtree.
+                                Try
+                                    CheckSubFolider()
+                                Catch ex As UnauthorizedAccessException
+                                End Try
 
 
                             End If
@@ -437,6 +452,7 @@ DoFourder:
 
                         If nofo >= 1 Then
 
+                            If UBound(foname) < UBound(foname2) Then ReDim Preserve foname(UBound(foname2))
                             For j = 0 To nofo
 
                                 foname(j) = foname2(j)

@@ -127,12 +127,13 @@ Public Class Form12
 
         str = TextBox1.Text
         ' Half-width and full-width spaces both separate keywords. One pass of ",," to "," turns
-        ' "a  b" into "a,b", but three separators in a row still leave an empty keyword.
+        ' "a  b" into "a,b"; the empty keywords that separators around or in a row leave are
+        ' dropped.
         str = Replace(str, " ", ",")
         str = Replace(str, "　", ",")
         str = Replace(str, ",,", ",")
 
-        keyw2 = Split(str, ",")
+        keyw2 = Split(str, ",").Where(Function(kw) kw <> "").ToArray()
         noi = UBound(keyw2)
 
         ListBox2.Items.Clear()
@@ -211,8 +212,9 @@ Public Class Form12
                     ' These tests run in turn on the same text, so a later match overwrites the
                     ' colour set by an earlier one.
                     ik = (InStr(sknd, "#"))
-                    ' With '#' the digits start at offset 1: "#FF8000" gives 255, 128, 0.
-                    If ik >= 1 Then
+                    ' With '#' the digits start at offset 1: "#FF8000" gives 255, 128, 0. A shorter
+                    ' text after '#' sets no colour.
+                    If ik >= 1 And sknd.Length >= 7 Then
                         r = "&H" + sknd.Substring(1, 2)
                         g = "&H" + sknd.Substring(3, 2)
                         b = "&H" + sknd.Substring(5, 2)
@@ -266,7 +268,7 @@ Public Class Form12
         str = Replace(str, "　", ",")
         str = Replace(str, ",,", ",")
 
-        keyw2 = Split(str, ",")
+        keyw2 = Split(str, ",").Where(Function(kw) kw <> "").ToArray()
         noi = UBound(keyw2)
 
         ListBox2.Items.Clear()
@@ -346,6 +348,8 @@ Public Class Form12
         Dim strTO() As String
         Dim k As Integer
 
+        ' Clearing the list for a new search leaves no page chosen.
+        If ListBox2.SelectedIndex < 0 Then Exit Sub
         ' Navigating away first makes the next Navigate a new load, not only a #page fragment
         ' change on the same document.
         WebBrowser1.Navigate("")
@@ -385,7 +389,7 @@ Public Class Form12
                         TextBox.SelectionColor = Color.FromArgb(r, g, b)
                     End If
                     ik = (InStr(sknd, "#"))
-                    If ik >= 1 Then
+                    If ik >= 1 And sknd.Length >= 7 Then
                         r = "&H" + sknd.Substring(1, 2)
                         g = "&H" + sknd.Substring(3, 2)
                         b = "&H" + sknd.Substring(5, 2)

@@ -28,8 +28,7 @@ Public Class Form18
     Private selectfo As String
     Private selectfo2, selectfo3 As String
     ''' <summary>
-    ''' Holds at most 1001 entries (indexes 0 to 1000). A folder with more subfolders makes
-    ''' ListFolderItems throw.
+    ''' Starts with 1001 entries (indexes 0 to 1000) and grows for a folder with more subfolders.
     ''' </summary>
     Dim foname(1000) As String
     Dim finame(20000) As String
@@ -203,7 +202,12 @@ Public Class Form18
         sq = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users")
 
         If sq < 1 Then
-            ListFolderItems(e.Node.FullPath)
+            ' A folder that cannot be read, such as an empty drive, is reported.
+            Try
+                ListFolderItems(e.Node.FullPath)
+            Catch ex As Exception When TypeOf ex Is IOException Or TypeOf ex Is UnauthorizedAccessException
+                MsgBox(ex.Message)
+            End Try
         End If
         If RadioButton1.Checked = True Then
             If RadioButton4.Checked = True Then
@@ -243,6 +247,7 @@ Public Class Form18
                     ' Each list line is "parent path,folder name", for example "C:\Books,Title".
                     stra = FolderPath & "," & namq.Name
                     ListBox1.Items.Add(namq.Name)
+                    If nofo > UBound(foname) Then ReDim Preserve foname(2 * nofo)
                     foname(nofo) = stra
                     nofo = nofo + 1
                 Next
@@ -378,10 +383,18 @@ Public Class Form18
 
                 nfolder = Label6.Text & "" & "\" & namout1(ica)
                 nfolder2 = Label6.Text & "" & "\" & namout2(ica)
-                ' A failing Move throws out of this handler, and moves already done stay done. A
+                ' A failing Move stops the loop, puts back the moves already done and reports it. A
                 ' row whose new name is another row's old name never gets here, because that name
                 ' already exists and the check rejects the file.
-                System.IO.Directory.Move(nfolder, nfolder2)
+                Try
+                    System.IO.Directory.Move(nfolder, nfolder2)
+                Catch ex As Exception When TypeOf ex Is IOException Or TypeOf ex Is UnauthorizedAccessException
+                    For icb1 = ica - 1 To 0 Step -1
+                        System.IO.Directory.Move(Label6.Text & "\" & namout2(icb1), Label6.Text & "\" & namout1(icb1))
+                    Next
+                    MsgBox(ex.Message & vbCrLf & "フォルダー名を元に戻しました。")
+                    Exit Sub
+                End Try
             Next
             Button1.Visible = False
 
@@ -494,6 +507,8 @@ Public Class Form18
                 If (.SelectedIndex <> -1) Then
 
                     ffol = Label6.Text & "" & "\" & ListBox1.SelectedItem
+                    ' The names are checked in the folder that lists the file, where they are renamed.
+                    selectfo = Label6.Text
 
                 End If
 
@@ -515,10 +530,12 @@ Public Class Form18
                     ff1 = txv.ReadLine()
                     Dim stb() As String
                     ' Column 0 is the current name. Columns 1 to 3 are rejoined with "&", so
-                    ' "A,B,C" renames A to "B&C". Rows with one field or more than four fields
-                    ' keep namnew from the previous row.
+                    ' "A,B,C" renames A to "B&C". Rows with more than four fields keep namnew from
+                    ' the previous row; a blank or one-field row, such as the list's last, is passed
+                    ' over.
                     stb = Split(ff1, ",")
                     ke = stb.Length
+                    If ke < 2 Then Continue Do
                     If ke = 2 Then
                         namnew = stb(1)
 
@@ -653,6 +670,8 @@ Public Class Form18
                 If (.SelectedIndex <> -1) Then
 
                     ffol = Label6.Text & "" & "\" & ListBox1.SelectedItem
+                    ' The names are checked in the folder that lists the file, where they are renamed.
+                    selectfo = Label6.Text
 
                 End If
 
@@ -674,6 +693,7 @@ Public Class Form18
                     Dim stb() As String
                     stb = Split(ff1, ",")
                     ke = stb.Length
+                    If ke < 2 Then Continue Do
                     If ke = 2 Then
                         namnew = stb(1)
 
@@ -818,6 +838,7 @@ Public Class Form18
             mybrush, _
             New RectangleF(e.Bounds.X, e.Bounds.Y, _
             e.Bounds.Width, e.Bounds.Height))
+        If str <> "ん" Then mybrush.Dispose()
 
         e.DrawFocusRectangle()
     End Sub
@@ -852,6 +873,7 @@ Public Class Form18
             mybrush, _
             New RectangleF(e.Bounds.X, e.Bounds.Y, _
             e.Bounds.Width, e.Bounds.Height))
+        If str <> "ん" Then mybrush.Dispose()
 
         e.DrawFocusRectangle()
     End Sub

@@ -60,6 +60,8 @@ Public Class Form20
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
 
+        ' Until a file is chosen in the list there is nothing to open.
+        If strlink = "" Then Exit Sub
         System.Diagnostics.Process.Start(strlink)
 
     End Sub
@@ -116,11 +118,11 @@ Public Class Form20
 
             Next
             ' Each link gets its own window name. With 4 existing links, the new one targets
-            ' dummy5.
-            strLinks = strLinks & "<a href=" & TextBox2.Text & " target=dummy" & N1 + 1 & ">" & TextBox1.Text & "</a><br>"
+            ' dummy5. The address is quoted and the title's markup characters are escaped.
+            strLinks = strLinks & "<a href=""" & System.Security.SecurityElement.Escape(TextBox2.Text) & """ target=dummy" & N1 + 1 & ">" & System.Security.SecurityElement.Escape(TextBox1.Text) & "</a><br>"
 
         Else
-            strLinks = "<a href=" & TextBox2.Text & " target=dummy0>" & TextBox1.Text & "</a><br>"
+            strLinks = "<a href=""" & System.Security.SecurityElement.Escape(TextBox2.Text) & """ target=dummy0>" & System.Security.SecurityElement.Escape(TextBox1.Text) & "</a><br>"
         End If
 
         ' Overwrites the file in Shift_JIS, the same encoding the reader uses and the page

@@ -82,7 +82,7 @@ Public Class Form21
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim N1, N2, N3, N4 As Integer
-        ' Slot 0 stays unused, so at most 3000 lines fit.
+        ' Slot 0 stays unused; lstr grows past 3000 lines, with room for the new group.
         Dim istr(3000), lstr(3000) As String
         If File.Exists(AfcFile) = True Then
             Dim rFs As New StreamReader(AfcFile, _
@@ -91,6 +91,7 @@ Public Class Form21
             N3 = 0
             Do Until rFs.EndOfStream = True
                 strAfc = rFs.ReadLine()
+                If N1 + 2 > UBound(lstr) Then ReDim Preserve lstr(2 * N1)
                 N2 = InStrRev(strAfc, TextBox1.Text)
                 If N2 > 0 Then
                     N1 = N1 + 1
@@ -119,7 +120,8 @@ Public Class Form21
             wFs.Close()
 
         Else
-            ' AfcFolder must already exist here, because only Button1_Click creates it.
+            ' AfcFolder is made here too, for a register before any look-up.
+            System.IO.Directory.CreateDirectory(AfcFolder)
             Dim wFs As New System.IO.StreamWriter(AfcFile, _
                            False, Encoding.GetEncoding("shift_jis"))
             strAfc = TextBox1.Text & "," & TextBox2.Text

@@ -129,6 +129,9 @@ Public Class BookTests
         f.リンクToolStripMenuItem.PerformClick()
         Dim f20 As Form20 = Opened(Of Form20)()
         Assert.Equal("作成", f20.Button2.Text)
+        ' The link clicked before a file is chosen opens nothing.
+        Dim click = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Assert.Null(Record.Exception(Sub() click.Invoke(f20.LinkLabel1, {New LinkLabelLinkClickedEventArgs(f20.LinkLabel1.Links(0))})))
         f20.TextBox1.Text = "一つ目"
         f20.TextBox2.Text = "http://localhost/a"
         f20.Button2.PerformClick()
@@ -136,8 +139,8 @@ Public Class BookTests
         f20.TextBox2.Text = "http://localhost/b"
         f20.Button2.PerformClick()
         Dim page As String = File.ReadAllText(Path.Combine(folder, "Sample・外部リンク集.html"), Encoding.GetEncoding("shift_jis"))
-        Assert.Contains("<a href=http://localhost/a target=dummy0>一つ目</a>", page)
-        Assert.Contains("<a href=http://localhost/b target=dummy2>二つ目</a>", page)
+        Assert.Contains("<a href=""http://localhost/a"" target=dummy0>一つ目</a>", page)
+        Assert.Contains("<a href=""http://localhost/b"" target=dummy2>二つ目</a>", page)
         Assert.Contains("Sample・外部リンク集.html", f20.ListBox1.Items.Cast(Of String)())
         f20.Dispose()
         f.Dispose()

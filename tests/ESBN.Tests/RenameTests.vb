@@ -41,7 +41,8 @@ Public Class RenameTests
     Public Sub FoldersAreRenamedByACsvAndRestored()
         Directory.CreateDirectory(Path.Combine(books, "旧一"))
         Directory.CreateDirectory(Path.Combine(books, "旧二"))
-        File.WriteAllLines(Path.Combine(books, "ren.csv"), {"旧一,新一", "旧二,新,二"}, Encoding.GetEncoding("shift_jis"))
+        ' The blank last line is the one the list writer leaves.
+        File.WriteAllLines(Path.Combine(books, "ren.csv"), {"旧一,新一", "旧二,新,二", ""}, Encoding.GetEncoding("shift_jis"))
         Dim f As Form18 = Open()
         ChooseCsv(f)
         Assert.Equal("変更", f.Button1.Text)
@@ -58,6 +59,32 @@ Public Class RenameTests
         f.Button1.PerformClick()
         Assert.Equal({"ren.csv", "旧一", "旧二"}, Directory.GetFileSystemEntries(books).Select(AddressOf Path.GetFileName).OrderBy(Function(s) s))
         Assert.Equal("復元が終了しました。", f.Label12.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ACsvIsCheckedAndRenamedInTheFolderThatListsIt()
+        Directory.CreateDirectory(Path.Combine(books, "旧一"))
+        Directory.CreateDirectory(Path.Combine(books, "旧二"))
+        Directory.CreateDirectory(Path.Combine(books, "Users"))
+        File.WriteAllLines(Path.Combine(books, "ren.csv"), {"旧一,新一", "旧二,新二"}, Encoding.GetEncoding("shift_jis"))
+        Dim f As Form18 = Open()
+        ' A folder that is not listed is selected after the books; the list still shows theirs.
+        SelectFolder(f.tvFolders, books & "/Users")
+        Assert.Equal(0, Answer(DialogResult.OK, Sub() f.ListBox1.SelectedItem = "ren.csv"))
+        Assert.True(f.Button1.Visible)
+
+        ' A new name taken after the check stops the renames and puts back those done.
+        Directory.CreateDirectory(Path.Combine(books, "新二"))
+        Assert.Equal(1, Answer(DialogResult.OK, AddressOf f.Button1.PerformClick))
+        Assert.Equal({"Users", "ren.csv", "新二", "旧一", "旧二"}, Directory.GetFileSystemEntries(books).Select(AddressOf Path.GetFileName).OrderBy(Function(s) s, StringComparer.Ordinal))
+        Assert.NotEqual("変更が終了しました。", f.Label12.Text)
+
+        ' A folder gone from the disk since it was listed is reported.
+        SelectFolder(f.tvFolders, books & "/旧一")
+        SelectFolder(f.tvFolders, books)
+        Directory.Delete(Path.Combine(books, "旧一"))
+        Assert.Equal(1, Answer(DialogResult.OK, Sub() SelectFolder(f.tvFolders, books & "/旧一")))
         f.Dispose()
     End Sub
 End Class

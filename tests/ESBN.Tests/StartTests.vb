@@ -24,12 +24,18 @@ Public Class StartTests
         Assert.Null(Start())
     End Sub
 
-    <Fact>
-    Public Sub AVariantIsRegisteredAndFoundInTheSetFolder()
-        Dim folder As String = Path.Combine(NewFolder(), "afc")
+    ''' <summary>Form21 shown, with the setting AfcFolder set to the folder.</summary>
+    Private Function Variants(folder As String) As Form21
         Global.ESBN.My.Settings("AfcFolder") = folder
         Dim f As Form21 = CType(Start("variants"), Form21)
         f.Show()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub AVariantIsRegisteredAndFoundInTheSetFolder()
+        Dim folder As String = Path.Combine(NewFolder(), "afc")
+        Dim f As Form21 = Variants(folder)
         f.TextBox1.Text = "辺"
         f.Button1.PerformClick()
         Assert.Equal("異字体は、登録されていません。", f.Label1.Text)
@@ -43,6 +49,24 @@ Public Class StartTests
         f.TextBox1.Text = "邊"
         f.Button1.PerformClick()
         Assert.Equal("異字体は　辺  邉  ", f.Label1.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AVariantIsRegisteredWithoutALookUpAndAfterALongList()
+        Dim folder As String = Path.Combine(NewFolder(), "afc")
+        Dim f As Form21 = Variants(folder)
+        f.TextBox1.Text = "辺"
+        f.TextBox2.Text = "邊"
+        f.Button2.PerformClick()
+        Dim afc As String = Path.Combine(folder, "afc.csv")
+        Assert.Equal({"辺,邊"}, Lines(afc))
+        File.WriteAllLines(afc, Enumerable.Range(1, 3000).Select(Function(i) "字" & i & ",異" & i), Encoding.GetEncoding("shift_jis"))
+        f.TextBox1.Text = "島"
+        f.TextBox2.Text = "嶋"
+        f.Button2.PerformClick()
+        Assert.Equal(3001, Lines(afc).Length)
+        Assert.Equal("島,嶋", Lines(afc).Last())
         f.Dispose()
     End Sub
 End Class
