@@ -22,7 +22,7 @@ Public Class Form16
     Private foname(1000) As String
     Private finame(20000) As String
     Private tofile(20000) As String
-    Private fromfile(1000) As String
+    Private fromfile(20000) As String
     Private nofo As Integer
     Private nofi As Integer
     Private ip As Integer
@@ -212,7 +212,15 @@ Public Class Form16
         Dim c3 As String = ""
         Dim line1 As String
         Dim count1 As Integer
-        For Each file As System.IO.FileInfo In dir.GetFiles()
+        Dim files() As System.IO.FileInfo
+        ' A folder that cannot be read, such as an empty drive, is reported and lists nothing.
+        Try
+            files = dir.GetFiles()
+        Catch ex As Exception When TypeOf ex Is System.IO.IOException Or TypeOf ex Is UnauthorizedAccessException
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
+        For Each file As System.IO.FileInfo In files
             ' The book's list is found by the "_Index.txt" suffix. Its name is kept in namto or
             ' namfrom, and its line count is shown as the page count.
             j1 = InStr(file.Name, "_Index.txt")
@@ -348,6 +356,13 @@ Public Class Form16
             Loop
             reader2.Close()
         End If
+        ' An insert position outside 0 to noto is asked again before a list is rewritten.
+        If RadioButton2.Checked = True Then
+            If Not IsNumeric(TextBox3.Text) OrElse CInt(TextBox3.Text) < 0 OrElse CInt(TextBox3.Text) > noto Then
+                MsgBox("挿入する位置に、0から" & noto & "までの頁番号を入力してください")
+                Exit Sub
+            End If
+        End If
         ' The lists are merged in Index, Memo, Text order. Each Replace expects the name the
         ' previous step left, so the steps cannot be reordered.
         If RadioButton1.Checked = True Then
@@ -394,11 +409,12 @@ Public Class Form16
             ' 13..8 and leaves 5..7 free.
             For i2 = jrename1 To noto - 1
                 jrename2 = jx2 + nofrom
-                ' tofile(n) must hold the file of page n. dsp(0) is the full path up to the first
-                ' underscore, so the renamed file stays in the same folder.
+                ' dsp(0) is the full path up to the first underscore, so the renamed file stays in
+                ' the same folder. tofile is in listing order, so page jx2's own file gives its
+                ' extension.
                 Dim dsp() As String = Split(tofile(jx2), "_")
                 Dim dsp4() As String = Split(dsp(1), ".")
-                typeto = dsp4(1)
+                typeto = If(System.IO.File.Exists(dsp(0) & "_" & jx2 & ".pdf"), "pdf", "jpg")
                 strout = dsp(0) & "_" & jrename2 & "." & typeto
                 strout2 = dsp(0) & "_" & jx2 & "." & typeto
                 System.IO.File.Move(strout2, strout)

@@ -146,6 +146,7 @@ Public Class Form19
         nofi = 0
         Label7.Visible = False
         flag2 = 0
+        od2 = 0
         stra = ""
         For Each oFiet In oDir.GetDirectories
             stra = stra & oFiet.Name & "&"
@@ -297,7 +298,8 @@ Public Class Form19
         inText = Replace(inText, " ", ",")
         inText = Replace(inText, "　", ",")
         inText = Replace(inText, ",,", ",")
-        aryx = Split(inText, ",")
+        ' The empty keywords that separators around or in a row leave are dropped.
+        aryx = Split(inText, ",").Where(Function(kw) kw <> "").ToArray()
         nx = UBound(aryx)
         numx = nx + 1
         ' instr2 holds folder and book name in alternating order. "D:\lib,BookA,E:\x,BookB" gives
@@ -371,6 +373,7 @@ Public Class Form19
                 strx = ""
                 instrok = StreamReader1.ReadToEnd
                 StreamReader1.Close()
+                StreamReader2.Close()
                 yaryo = Split(instrok, vbLf)
                 numz = yaryo.Length - 1
                 For ii = 0 To numz - 3
@@ -493,6 +496,8 @@ Public Class Form19
         Dim fic As Integer
         Dim jx As Integer
         Dim lastnam As String
+        ' The source book's path without its list suffix; instr2 keeps the list of books.
+        Dim fromnam As String
         aryx = Split(instr2, "\")
         jx = UBound(aryx)
         lastnam = aryx(jx)
@@ -511,7 +516,7 @@ Public Class Form19
             ix = 1
             outstrz = ""
             instr4 = nohit
-            instr2 = selectfo & "\" & EBnam
+            fromnam = selectfo & "\" & EBnam
             Dim StreamReader00 As StreamReader = New StreamReader(Orignam, System.Text.Encoding.GetEncoding("Shift-JIS"))
             Do While (StreamReader00.EndOfStream = False)
                 outstrz = outstrz & StreamReader00.ReadLine()
@@ -541,9 +546,9 @@ Public Class Form19
             aryx = Split(instr5, ",")
             ibc1 = 1
 
-            FullPathIndex = instr2 & "_Index.txt"
-            FullPathText = instr2 & "_Text.txt"
-            FullPathMemo = instr2 & "_Memo.txt"
+            FullPathIndex = fromnam & "_Index.txt"
+            FullPathText = fromnam & "_Text.txt"
+            FullPathMemo = fromnam & "_Memo.txt"
             Dim StreamReader1 As StreamReader = New StreamReader(FullPathIndex, System.Text.Encoding.GetEncoding("Shift-JIS"))
             Dim StreamReader2 As StreamReader = New StreamReader(FullPathText, System.Text.Encoding.GetEncoding("Shift-JIS"))
             Dim StreamReader3 As StreamReader = New StreamReader(FullPathMemo, System.Text.Encoding.GetEncoding("Shift-JIS"))
@@ -592,7 +597,7 @@ Public Class Form19
             Orignam = selectfo2 & "\" & wary(nx) & "_Orig.txt"
             Dim StreamWriter4 As New StreamWriter(Orignam, False, System.Text.Encoding.GetEncoding("shift_jis"))
             instr4 = nohit
-            instr2 = selectfo & "\" & EBnam
+            fromnam = selectfo & "\" & EBnam
             ' ito and jto are reset only in Button1_Click, so numbering starts at 1 for each save.
             For ij As Integer = 0 To instr4 - 1
                 newfile = pgn(ij + 1)
@@ -610,9 +615,9 @@ Public Class Form19
             Dim StreamWriter3 As New StreamWriter(Memonam1, False, System.Text.Encoding.GetEncoding("shift_jis"))
             ibc1 = 1
 
-            FullPathIndex = instr2 & "_Index.txt"
-            FullPathText = instr2 & "_Text.txt"
-            FullPathMemo = instr2 & "_Memo.txt"
+            FullPathIndex = fromnam & "_Index.txt"
+            FullPathText = fromnam & "_Text.txt"
+            FullPathMemo = fromnam & "_Memo.txt"
             Dim StreamReader1 As StreamReader = New StreamReader(FullPathIndex, System.Text.Encoding.GetEncoding("Shift-JIS"))
             Dim StreamReader2 As StreamReader = New StreamReader(FullPathText, System.Text.Encoding.GetEncoding("Shift-JIS"))
             Dim StreamReader3 As StreamReader = New StreamReader(FullPathMemo, System.Text.Encoding.GetEncoding("Shift-JIS"))
@@ -830,6 +835,7 @@ Public Class Form19
         Dim ssk() As String
         Dim pp2 As String
         Dim pp3 As String
+        Dim extnam As String
 
         ' Page files are renamed in two passes through temporary "tenpofile_n" names because the
         ' new numbers reuse names still held by other pages. For example, when a new page goes to
@@ -846,16 +852,16 @@ Public Class Form19
             pp3 = Foldername & "\" & EBname & "_" & ib1 & ".pdf"
             If File.Exists(pp2) Then
                 newfile = pp2
-                ' From here on instr3 holds the extension of the last moved file. A page with both
-                ' a .jpg and a .pdf is taken as the .pdf.
-                instr3 = "jpg"
+                ' extnam holds the extension of the file moved; instr3 keeps the search mode. A page
+                ' with both a .jpg and a .pdf is taken as the .pdf.
+                extnam = "jpg"
             End If
             If File.Exists(pp3) Then
                 newfile = pp3
-                instr3 = "pdf"
+                extnam = "pdf"
             End If
-            pp1 = Foldername & mypath & "_" & op & "." & instr3
-            nowname = Foldername & "\" & EBname & "_" & op & "." & instr3
+            pp1 = Foldername & mypath & "_" & op & "." & extnam
+            nowname = Foldername & "\" & EBname & "_" & op & "." & extnam
             foname0(op) = pp1
             foname00(op) = nowname
             File.Move(newfile, pp1)

@@ -90,15 +90,15 @@ Partial Public Class Form2
                 fm = selectfo & "\" & EBnam & "_Memo.txt"
 
             End If
-            ' Each file that will be rewritten is opened once first. A file held by another
-            ' process stops all writing, so none of the three files is partly updated while
-            ' another fails.
+            ' Each file that will be rewritten is opened once first, without emptying it. A file
+            ' held by another process stops all writing, so none of the three files is partly
+            ' updated while another fails.
             Dim ip As Integer = 0
             If noinput1 > 0 Then
                 Try
-                    ' Opening with append False already empties the file. Only IOException is
+                    ' Opening with append True leaves the file as it is. Only IOException is
                     ' caught, so a ChCode that GetEncoding does not know is not handled here.
-                    Dim AF As New System.IO.StreamWriter(fi, False, System.Text.Encoding.GetEncoding(ChCode))
+                    Dim AF As New System.IO.StreamWriter(fi, True, System.Text.Encoding.GetEncoding(ChCode))
                     AF.Close()
                 Catch ex As System.IO.IOException
                     MsgBox(ex.Message)
@@ -108,7 +108,7 @@ Partial Public Class Form2
             End If
             If noinput2 > 0 Then
                 Try
-                    Dim AF As New System.IO.StreamWriter(ft, False, System.Text.Encoding.GetEncoding(ChCode))
+                    Dim AF As New System.IO.StreamWriter(ft, True, System.Text.Encoding.GetEncoding(ChCode))
                     AF.Close()
                 Catch ex As System.IO.IOException
                     MsgBox(ex.Message)
@@ -118,7 +118,7 @@ Partial Public Class Form2
             End If
             If noinput3 > 0 Then
                 Try
-                    Dim AF As New System.IO.StreamWriter(fm, False, System.Text.Encoding.GetEncoding(ChCode))
+                    Dim AF As New System.IO.StreamWriter(fm, True, System.Text.Encoding.GetEncoding(ChCode))
                     AF.Close()
                 Catch ex As System.IO.IOException
                     MsgBox(ex.Message)
@@ -219,7 +219,8 @@ Partial Public Class Form2
                 Next
             End If
             ' bno records the page just saved. The flags are cleared so exit does not prompt again
-            ' for these edits.
+            ' for these edits; when nothing was written they stay set.
+            If ip = 1 Then Exit Sub
             bno = pno
             noinput1 = 0
             noinput2 = 0
@@ -236,7 +237,7 @@ Partial Public Class Form2
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click '終了
         If StrCopy <> "" Then
             Dim WC As MsgBoxResult
-            WC = MsgBox(nccopy & "枚を切り抜きました。保存先のフォルダーを選択してください。", MsgBoxStyle.YesNo, MessageBoxIcon.Exclamation)
+            WC = MsgBox(nccopy & "枚を切り抜きました。保存先のフォルダーを選択してください。", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation)
             If WC = MsgBoxResult.Yes Then
                 Dim ng3 As New Form9
                 ' Label3 and Label2 carry the book type and base path to Form9 through instr3 and
@@ -260,7 +261,7 @@ Partial Public Class Form2
         Dim WC2 As MsgBoxResult
         ' Pages are deleted only when delst is 1 and there is something to delete.
         If delst = 1 And delpn > 0 Then
-            WC2 = MsgBox(delpn & "枚を削除します。", MsgBoxStyle.YesNo, MessageBoxIcon.Exclamation)
+            WC2 = MsgBox(delpn & "枚を削除します。", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation)
             If WC2 = MsgBoxResult.Yes Then
                 DelPage()
             End If
@@ -283,7 +284,8 @@ Partial Public Class Form2
                 noinput2 = 1
                 noinput3 = 1
                 SavePage()
-                Me.Close()
+                ' A file that could not be written keeps the window open.
+                If noinput1 = 0 Then Me.Close()
             End If
         Else
             Dim msg As String = ""
@@ -324,7 +326,7 @@ Partial Public Class Form2
 
     ''' <summary>
     ''' Writes the files whose flag is set in the current ChCode. The arrays are used as they stand
-    ''' and the text boxes are not read.
+    ''' and the text boxes are not read. The flags are cleared only when the files were written.
     ''' </summary>
     Private Sub SavePage()
         Button17.Visible = False
@@ -335,7 +337,7 @@ Partial Public Class Form2
         fm = selectfo & "\" & EBnam & "_Memo.txt"
         If noinput1 > 0 Then
             Try
-                Dim AF As New System.IO.StreamWriter(fi, False, System.Text.Encoding.GetEncoding(ChCode))
+                Dim AF As New System.IO.StreamWriter(fi, True, System.Text.Encoding.GetEncoding(ChCode))
                 AF.Close()
             Catch ex As System.IO.IOException
                 MsgBox(ex.Message)
@@ -345,7 +347,7 @@ Partial Public Class Form2
         End If
         If noinput2 > 0 Then
             Try
-                Dim AF As New System.IO.StreamWriter(ft, False, System.Text.Encoding.GetEncoding(ChCode))
+                Dim AF As New System.IO.StreamWriter(ft, True, System.Text.Encoding.GetEncoding(ChCode))
                 AF.Close()
             Catch ex As System.IO.IOException
                 MsgBox(ex.Message)
@@ -355,7 +357,7 @@ Partial Public Class Form2
         End If
         If noinput3 > 0 Then
             Try
-                Dim AF As New System.IO.StreamWriter(fm, False, System.Text.Encoding.GetEncoding(ChCode))
+                Dim AF As New System.IO.StreamWriter(fm, True, System.Text.Encoding.GetEncoding(ChCode))
                 AF.Close()
             Catch ex As System.IO.IOException
                 MsgBox(ex.Message)
@@ -441,6 +443,8 @@ Partial Public Class Form2
                 End If
             Next
         End If
+        ' When nothing was written the flags stay set, for the next write or exit.
+        If ip = 1 Then Exit Sub
         bno = pno
         noinput1 = 0
         noinput2 = 0

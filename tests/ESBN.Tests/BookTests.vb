@@ -36,6 +36,9 @@ Public Class BookTests
         Assert.Equal("メモ二", f.MemoBox.Text)
         f.最終頁にToolStripMenuItem.PerformClick()
         Assert.Equal("海が見えた", f.TextBox.Text)
+        ' The last page goes back, and not on.
+        Assert.True(f.Button4.Visible)
+        Assert.False(f.Button3.Visible)
         f.前にWToolStripMenuItem.PerformClick()
         Assert.Equal("2", f.TextBox2.Text)
         ' A page number out of range is refused and the shown page's number comes back.
@@ -45,6 +48,39 @@ Public Class BookTests
         f.IndexList.SelectedIndex = 0
         Assert.Equal("1", f.TextBox2.Text)
         Assert.Equal("表紙の本文", f.TextBox.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PageFilesThatTheListsDoNotMatchAreReported()
+        Dim folder As String = SampleBook("jpg")
+        File.Copy(Path.Combine(folder, "Sample_3.jpg"), Path.Combine(folder, "Sample_4.jpg"))
+        Dim f As Form2 = Nothing
+        Assert.Equal(1, Answer(DialogResult.OK, Sub() f = OpenBook(folder, "Sample")))
+        Assert.True(f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub AListHeldByAnotherProgramKeepsTheFilesAndTheEdits()
+        Dim folder As String = SampleBook("jpg")
+        Dim index As String = Path.Combine(folder, "Sample_Index.txt")
+        Dim before As String() = Lines(index, "euc-jp")
+        Dim f As Form2 = OpenBook(folder, "Sample")
+        f.IndexBox.Text = "新目次"
+        f.MemoBox.Text = "新メモ"
+        Using held As New FileStream(Path.Combine(folder, "Sample_Memo.txt"), FileMode.Open, FileAccess.Read, FileShare.None)
+            Assert.Equal(2, Answer(DialogResult.OK, AddressOf f.Button6.PerformClick))
+            Assert.Equal(before, Lines(index, "euc-jp"))
+            ' A new encoding chosen at exit is not written either, and the window stays open.
+            f.ListBox3.SelectedItem = "shift_jis"
+            Assert.Equal(3, Answer(DialogResult.Yes, AddressOf f.Button8.PerformClick))
+            Assert.False(f.IsDisposed)
+            Assert.Equal(before, Lines(index, "euc-jp"))
+        End Using
+        ' The edits are still there to write at exit.
+        Assert.Equal(1, Answer(DialogResult.Yes, AddressOf f.Button8.PerformClick))
+        Assert.Equal("1&新目次&", Lines(index)(0))
+        Assert.Equal("1&新メモ&", Lines(Path.Combine(folder, "Sample_Memo.txt"))(0))
         f.Dispose()
     End Sub
 
@@ -161,9 +197,10 @@ Public Class BookTests
         WriteBook(folder, "Photo", "jpg", "shift_jis", {"x"}, {"x"}, {"x"})
         File.Move(Path.Combine(folder, "Photo_1.jpg"), Path.Combine(folder, "a.jpg"))
         File.Copy(Path.Combine(folder, "a.jpg"), Path.Combine(folder, "b.jpg"))
-        File.WriteAllLines(Path.Combine(folder, "Photo_Index.txt"), {"a.jpg&", "b.jpg&"})
-        File.WriteAllLines(Path.Combine(folder, "Photo_Text.txt"), {"a.jpg&text a&", "b.jpg&text b&"})
-        File.WriteAllLines(Path.Combine(folder, "Photo_Memo.txt"), {"a.jpg&memo a&", "b.jpg&memo b&"})
+        ' x.jpg and y.jpg, next to each other in the lists, are not in the folder.
+        File.WriteAllLines(Path.Combine(folder, "Photo_Index.txt"), {"a.jpg&", "x.jpg&", "y.jpg&", "b.jpg&"})
+        File.WriteAllLines(Path.Combine(folder, "Photo_Text.txt"), {"a.jpg&text a&", "x.jpg&", "y.jpg&", "b.jpg&text b&"})
+        File.WriteAllLines(Path.Combine(folder, "Photo_Memo.txt"), {"a.jpg&memo a&", "x.jpg&", "y.jpg&", "b.jpg&memo b&"})
         Dim f As Form2 = OpenBook(folder, "Photo")
         Assert.Equal({"a.jpg", "b.jpg"}, f.IndexList.Items.Cast(Of String)())
         Assert.Equal({"text a", "memo a"}, {f.TextBox.Text, f.MemoBox.Text})

@@ -57,6 +57,70 @@ Public Class MergeTests
     End Sub
 
     <Fact>
+    Public Sub AnInsertPositionOutsideTheTargetIsAskedAgain()
+        Dim before As String() = Lines(Path.Combine(dest, "Dest_Index.txt"))
+        Dim f As Form16 = CType(Global.ESBN.My.MyApplication.StartForm({"merge"}), Form16)
+        f.Show()
+        f.RadioButton2.Checked = True
+        SelectFolder(f.tvFolders, dest)
+        SelectFolder(f.TreeView1, src)
+        For Each position As String In {"", "一", "3"}
+            f.TextBox3.Text = position
+            Assert.Equal(1, Answer(DialogResult.OK, AddressOf f.Button1.PerformClick))
+            Assert.Equal(before, Lines(Path.Combine(dest, "Dest_Index.txt")))
+            Assert.Equal(5, Directory.GetFiles(dest).Length)
+        Next
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AFolderGoneOrOfManyPagesIsListed()
+        Dim f As Form16 = CType(Global.ESBN.My.MyApplication.StartForm({"merge"}), Form16)
+        f.Show()
+        Dim gone As String = Path.Combine(src, "gone")
+        Directory.CreateDirectory(gone)
+        SelectFolder(f.TreeView1, gone)
+        SelectFolder(f.TreeView1, src)
+        Directory.Delete(gone)
+        Assert.Equal(1, Answer(DialogResult.OK, Sub() SelectFolder(f.TreeView1, gone)))
+        f.Dispose()
+
+        Dim many As String = NewFolder()
+        Dim texts As String() = Enumerable.Range(1, 1001).Select(Function(i) "p" & i).ToArray()
+        WriteBook(many, "Many", "pdf", "shift_jis", texts, texts, texts)
+        f = CType(Global.ESBN.My.MyApplication.StartForm({"merge"}), Form16)
+        f.Show()
+        SelectFolder(f.tvFolders, dest)
+        SelectFolder(f.TreeView1, many)
+        f.Button1.PerformClick()
+        Assert.Equal("page 1001", File.ReadAllText(Path.Combine(dest, "Dest_1003.pdf")))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub InsertIntoABookOfJpgAndPdfPagesMovesEachPageByItsOwnName()
+        Dim mixed As String = NewFolder()
+        Dim texts As String() = Enumerable.Range(1, 10).Select(Function(i) "m" & i).ToArray()
+        WriteBook(mixed, "Mix", "jpg", "shift_jis", texts, texts, texts)
+        For Each i As Integer In {2, 5, 9, 10}
+            File.Delete(Path.Combine(mixed, "Mix_" & i & ".jpg"))
+            File.WriteAllText(Path.Combine(mixed, "Mix_" & i & ".pdf"), "pdf " & i)
+        Next
+        Dim f As Form16 = CType(Global.ESBN.My.MyApplication.StartForm({"merge"}), Form16)
+        f.Show()
+        f.RadioButton2.Checked = True
+        SelectFolder(f.tvFolders, mixed)
+        SelectFolder(f.TreeView1, src)
+        f.TextBox3.Text = "1"
+        f.Button1.PerformClick()
+        Assert.Equal("pdf 2", File.ReadAllText(Path.Combine(mixed, "Mix_5.pdf")))
+        Assert.Equal("pdf 10", File.ReadAllText(Path.Combine(mixed, "Mix_13.pdf")))
+        Assert.True(File.Exists(Path.Combine(mixed, "Mix_11.jpg")))
+        Assert.Equal(13, Directory.GetFiles(mixed, "Mix_*.*").Count(Function(p) Not p.EndsWith(".txt")))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub InsertPutsThePagesAfterTheGivenPage()
         Merge("1")
         Assert.Equal({"Dest_1", "Src_1", "Src_2", "Src_3", "Dest_2"}, DestPages())
