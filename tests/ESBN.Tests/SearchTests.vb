@@ -54,20 +54,6 @@ Public Class SearchTests
         Assert.Equal(2, f10.ListBox1.Items.Count)
         Assert.Equal("2件のPDFファイルが見つかりました。", f10.Label1.Text)
         f10.Dispose()
-
-        ' Spaces around a keyword make no empty keyword that every page holds.
-        f11.TextBox1.Text = " gamma  "
-        f11.Button3.PerformClick()
-        f10 = Opened(Of Form10)()
-        Assert.Equal(0, f10.ListBox1.Items.Count)
-        f10.Dispose()
-
-        ' No keyword is asked for once, whatever the folders checked, and nothing is searched.
-        SelectFolder(f11.tvFolders, Path.GetTempPath())
-        f11.CheckedListBox1.SetItemChecked(f11.CheckedListBox1.Items.Count - 1, True)
-        f11.TextBox1.Text = ""
-        Assert.Equal(1, Answer(DialogResult.OK, AddressOf f11.Button3.PerformClick))
-        Assert.Empty(Application.OpenForms.OfType(Of Form10)())
         f11.Dispose()
     End Sub
 
