@@ -413,7 +413,6 @@ Public Class Form16
                 ' the same folder. tofile is in listing order, so page jx2's own file gives its
                 ' extension.
                 Dim dsp() As String = Split(tofile(jx2), "_")
-                Dim dsp4() As String = Split(dsp(1), ".")
                 typeto = If(System.IO.File.Exists(dsp(0) & "_" & jx2 & ".pdf"), "pdf", "jpg")
                 strout = dsp(0) & "_" & jrename2 & "." & typeto
                 strout2 = dsp(0) & "_" & jx2 & "." & typeto
