@@ -1,7 +1,5 @@
 Option Explicit On
 
-Imports System
-Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.IO
 Public Class Form19
