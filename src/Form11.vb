@@ -126,7 +126,7 @@ Public Class Form11
     End Sub
     Private Sub ListEBname()
 
-        Dim i As Integer, j As Integer, k As Integer, n As Integer, ns As Integer, nt As Integer, nq As Integer
+        Dim i As Integer, j As Integer, k As Integer, n As Integer, ns As Integer, nq As Integer
         Dim str3() As String
         Dim noc(100) As String, check As String
         check = ""
@@ -173,7 +173,7 @@ Public Class Form11
 
     End Sub
     Private Sub CheckEBname()
-        Dim checkIndex As String, checkPDF As String
+        Dim checkPDF As String
 
         EBnam = ""
         Dim ierr As Integer, ierr2 As Integer, ierr3 As Integer, i As Integer
@@ -246,10 +246,10 @@ Public Class Form11
     End Sub
     Private Sub CheckEb()
         Dim checkIndex As String, checkMemo As String, checkText As String
-        Dim ss As String, i As Integer, SearchString As String, st As String
+        Dim ss As String, i As Integer
         Dim noc As Integer
-        Dim noh As Integer, str3() As String
-        Dim hitFo As String, hitFi As String
+        Dim noh As Integer
+        Dim hitFo As String
 
         checkIndex = selectfo & "\" & EBnam & "_Index.txt"
 
@@ -347,7 +347,6 @@ Public Class Form11
     Private Sub Button3_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim i As Integer, j As Integer, k As Integer, nc As Integer, sbs As String
         Dim Sub12 As Form10
-        Dim fo2(100) As String
         ' icn becomes the item count, so the next selected folder is stored at the matching index.
         icn = CheckedListBox1.Items.Count
         k = 0

@@ -161,7 +161,6 @@ Public Class Form16
         ' ファイルの一覧を表示
         '************************************************************************
         Dim b As Integer
-        Dim b3 As String
         ' b is nonzero when the path contains any of these names anywhere. Such folders are never
         ' listed, including ones whose names merely contain "Users" or "Windows".
         b = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users")
@@ -190,7 +189,6 @@ Public Class Form16
         ' ファイルの一覧を表示
         '************************************************************************
         Dim b As Integer
-        Dim b3 As String
         b = InStr(selectfo, "Documents and Settings") + InStr(selectfo, "Program Files") + InStr(selectfo, "Windows") + InStr(selectfo, "Recycle.Bin") + InStr(selectfo, "PerfLogs") + InStr(selectfo, "System Volume Information") + InStr(selectfo, "ProgramData") + InStr(selectfo, "Users")
         If b < 1 Then
             ListFolderItems(e.Node.FullPath)
@@ -316,10 +314,7 @@ Public Class Form16
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim c1, strout, strout2 As String
-        Dim noout As Integer
-        Dim i2, j2, jrename1, jrename2, jx, jx2 As Integer
-        Dim dspx() As String
-        Dim dsptem(20000) As String
+        Dim i2, jrename1, jrename2, jx, jx2 As Integer
         Label3.ForeColor = Color.Black
         Label4.ForeColor = Color.Black
         Label5.ForeColor = Color.Black
@@ -441,7 +436,6 @@ Public Class Form16
 
         Dim di2 As Integer
         Dim j2 As Integer
-        Dim commandLine1 As String
         Dim commandLine2 As String
         Dim commandLine3 As String
         ' The merged list can hold at most 20001 lines.
@@ -488,7 +482,6 @@ Public Class Form16
         Dim dspx() As String
 
         Dim di2, j2, di3 As Integer
-        Dim commandLine1 As String
         Dim commandLine2 As String
         Dim commandLine3 As String
         Dim datard2(20000) As String

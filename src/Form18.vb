@@ -291,22 +291,9 @@ Public Class Form18
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim ir As Integer
         Dim ip(10000) As Integer
 
-        Dim str, str2 As String
-        Dim tx1 As StreamReader
-        Dim tx2 As StreamWriter
-        Dim kf1, kf2 As String
-        Dim fo As DirectoryInfo
-        Dim outcsv As String
-        Dim ln1, ln2, ln3, ln4 As String
-        Dim infolder As String
-        Dim outname As String
-        Dim fc1, fc2, dr1, dr2, di1, di2 As System.IO.FileInfo
-        Dim namq As DirectoryInfo
-        Dim strb As String
-        Dim ff, ica, icb1, icb2 As Integer
+        Dim ica, icb1 As Integer
 
 
         If RadioButton1.Checked = True Then
@@ -343,9 +330,6 @@ Public Class Form18
                 tx3.Close()
 
 
-                Dim fitb1 As DirectoryInfo
-                fitb1 = New System.IO.DirectoryInfo(Label7.Text & "\")
-
                 ListBox2.Items.Clear()
 
                 Button1.Visible = False
@@ -365,12 +349,6 @@ Public Class Form18
 
             Dim nfolder As String
             Dim nfolder2 As String
-            Dim filename As String
-            Dim fofrom As String
-            Dim ba, bb As Integer
-
-
-            fofrom = Label7.Text
 
             For ica = 0 To ic - 1
                 ip(ica) = 0
@@ -492,11 +470,11 @@ Public Class Form18
         Label11.Visible = False
         RadioButton4.Visible = False
 
-        Dim a, b, c, m As Integer
+        Dim a, c As Integer
         Dim ffol As String
         ffol = ""
         Dim ke As Integer
-        Dim namto, namnew As String
+        Dim namnew As String
         namnew = ""
 
         ListBox1.Visible = False

@@ -136,7 +136,6 @@ Public Class Form19
         Dim oDir As New System.IO.DirectoryInfo(FolderPath & "\")
         Dim oFile As System.IO.FileInfo
         Dim oFiet As System.IO.DirectoryInfo
-        Dim f(100) As String
         Dim instrok As String
         Dim hitpos As Integer
 
@@ -200,7 +199,6 @@ Public Class Form19
         Dim oDir As New System.IO.DirectoryInfo(Foldername & "\")
         Dim oFile As System.IO.FileInfo
         Dim oFiet As System.IO.DirectoryInfo
-        Dim f(100) As String
         Dim hitpos As Integer
 
         nofo = 0
@@ -265,8 +263,6 @@ Public Class Form19
         Dim kk As String
         Dim aryp() As String
         Dim aryf() As String
-        Dim checkd(100) As String
-        Dim remanum(100) As String
         Dim inText As String
         ito = 0
         jto = 0
@@ -661,7 +657,6 @@ Public Class Form19
         Dim nihb As Integer
         Dim PITI(10000) As Integer
         Dim ListBox0(10000) As String
-        Dim ListBox12(10000) As String
         Dim tono As Integer
         Dim tonum1 As Integer
         Dim i As Integer

@@ -71,7 +71,7 @@ Public Class Form20
     ''' existing link lines are carried over.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim N1, N2, N3, N4 As Integer
+        Dim N1, N2, N3 As Integer
         Dim strHead, strLinks, strBottom As String
         Dim istr(2000) As String
         Dim instr As String

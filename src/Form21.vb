@@ -81,9 +81,9 @@ Public Class Form21
     ''' whole file is then rewritten in its original order.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim N1, N2, N3, N4 As Integer
+        Dim N1, N2, N3 As Integer
         ' Slot 0 stays unused; lstr grows past 3000 lines, with room for the new group.
-        Dim istr(3000), lstr(3000) As String
+        Dim lstr(3000) As String
         If File.Exists(AfcFile) = True Then
             Dim rFs As New StreamReader(AfcFile, _
                            Encoding.GetEncoding("Shift-JIS"))
