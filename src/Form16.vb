@@ -49,7 +49,6 @@ Public Class Form16
     ' 初期設定を行います。
     '************************************************************************
     Private Sub Form16_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim f14 As New Form14
         Button1.Visible = False
         Label4.Visible = True
         Label6.Visible = False

@@ -67,7 +67,6 @@ Public Class Form18
 
 
     Private Sub Form18_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim f12 As New Form18
 
         Button1.Visible = False
         Label2.Visible = False

@@ -62,7 +62,6 @@ Public Class Form19
     Dim filefromname(1000) As String
     Dim ftype(1000) As String
     Private Sub Form19_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim fmm As New Form19
         Button1.Visible = True
         Label4.Visible = True
         Label6.Visible = True
