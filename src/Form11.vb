@@ -18,7 +18,7 @@ Public Class Form11
     Dim strnam(5000) As String, keyw2() As String
     Dim noi As Integer, keywindex As Integer, nokey As Integer, nohit As Integer
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form11_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Loading selects the C drive node, which raises AfterSelect. Starting at -1 keeps that
         ' automatic selection out of the checked list.
@@ -346,7 +346,7 @@ Public Class Form11
 
     Private Sub Button3_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim i As Integer, j As Integer, k As Integer, nc As Integer, sbs As String
-        Dim Sub12 As Form10
+        Dim f10 As Form10
         ' icn becomes the item count, so the next selected folder is stored at the matching index.
         icn = CheckedListBox1.Items.Count
         k = 0
@@ -466,25 +466,25 @@ DoFourder:
                 End If
             End If
         Next i
-        Sub12 = New Form10
+        f10 = New Form10
         ' Results go out as one comma-separated string: "11", the PDF count, each path, the
         ' keyword count, each keyword, then "and" or "or". Example:
         ' "11,1,C:\Books\a.pdf,2,history,novel,and".
-        Sub12.gsInfo = "11," & nopdf
+        f10.gsInfo = "11," & nopdf
         For i = 1 To nopdf
-            Sub12.gsInfo = Sub12.gsInfo & "," & strnam(i)
+            f10.gsInfo = f10.gsInfo & "," & strnam(i)
         Next
-        Sub12.gsInfo = Sub12.gsInfo & "," & nokey
+        f10.gsInfo = f10.gsInfo & "," & nokey
         For i = 0 To nokey - 1
-            Sub12.gsInfo = Sub12.gsInfo & "," & keyw2(i)
+            f10.gsInfo = f10.gsInfo & "," & keyw2(i)
         Next
         If RadioButton1.Checked Then
-            Sub12.gsInfo = Sub12.gsInfo & "," & "and"
+            f10.gsInfo = f10.gsInfo & "," & "and"
         End If
         If RadioButton2.Checked Then
-            Sub12.gsInfo = Sub12.gsInfo & "," & "or"
+            f10.gsInfo = f10.gsInfo & "," & "or"
         End If
-        Sub12.Show()
+        f10.Show()
     End Sub
 
     Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

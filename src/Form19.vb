@@ -655,7 +655,7 @@ Public Class Form19
         Dim nihu As Integer
         Dim nihb As Integer
         Dim PITI(10000) As Integer
-        Dim ListBox0(10000) As String
+        Dim OrigLine(10000) As String
         Dim tono As Integer
         Dim tonum1 As Integer
         Dim i As Integer
@@ -687,8 +687,8 @@ Public Class Form19
         Do While (StreamReader11.EndOfStream = False)
             ' Each Orig line has the form "Book_page.ext". The book is the text before the first
             ' "_", and the page must parse as an Integer, or Integer.Parse throws.
-            ListBox0(tonum1) = StreamReader11.ReadLine()
-            ss = Split(ListBox0(tonum1), ".")
+            OrigLine(tonum1) = StreamReader11.ReadLine()
+            ss = Split(OrigLine(tonum1), ".")
             s = Split(ss(0), "_")
             foname2t(tonum1) = s(0)
             PITI(tonum1) = Integer.Parse(s(1))
@@ -706,7 +706,7 @@ Public Class Form19
         i = 0
         ' Only the lines appended in this save are placed, from od3 = od2 + 1 to od4. od2 still
         ' holds the Orig line count from the last folder listing, taken before the save. foname2s
-        ' maps a position to its line in ListBox0. Each new entry goes between two same-book
+        ' maps a position to its line in OrigLine. Each new entry goes between two same-book
         ' entries whose pages enclose it, after the last entry of a same-book run with a lower
         ' page, or before the first entry of a run with a higher page. Example: with Orig lines
         ' BookA_3 and BookA_9 and a new BookA_5 (od2 = 2, od4 = 3), the pages at ib2 = 1 give 3 <
@@ -761,7 +761,7 @@ Public Class Form19
         Dim StreamWriter1 As New StreamWriter(Orignam, False, System.Text.Encoding.GetEncoding("shift_jis"))
         For i = 1 To od4
             k = foname2s(i)
-            StreamWriter1.WriteLine(ListBox0(k))
+            StreamWriter1.WriteLine(OrigLine(k))
         Next i
         StreamWriter1.Close()
 

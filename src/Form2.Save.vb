@@ -239,19 +239,19 @@ Partial Public Class Form2
             Dim WC As MsgBoxResult
             WC = MsgBox(nccopy & "枚を切り抜きました。保存先のフォルダーを選択してください。", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation)
             If WC = MsgBoxResult.Yes Then
-                Dim ng3 As New Form9
+                Dim f9 As New Form9
                 ' Label3 and Label2 carry the book type and base path to Form9 through instr3 and
                 ' instr2.
                 Label3.Text = ftype
                 Label2.Text = selectfo & "\" & EBnam
-                ng3.instr1 = EBnam
-                ng3.instr2 = Label2.Text
-                ng3.instr3 = Label3.Text
-                ng3.instr4 = nccopy
-                ng3.instr5 = StrCopy
-                ng3.instr6 = ChCode
+                f9.instr1 = EBnam
+                f9.instr2 = Label2.Text
+                f9.instr3 = Label3.Text
+                f9.instr4 = nccopy
+                f9.instr5 = StrCopy
+                f9.instr6 = ChCode
                 ' Show is modeless, so the exit steps below run without waiting for Form9.
-                ng3.Show()
+                f9.Show()
             End If
         End If
         ' Commits the on-screen page to the arrays before the save prompts, so a save made from
