@@ -197,7 +197,7 @@ Public Class Form12
                     sknd = TextBox4.Text
                     ' The default "#RGB" text hits this test; Exit Sub then stops all further
                     ' highlighting on this page.
-                    ik = (InStr(sknd, "RGB"))
+                    ik = InStr(sknd, "RGB")
                     If ik >= 1 Then
                         MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
                         Exit Sub
@@ -211,7 +211,7 @@ Public Class Form12
                     End If
                     ' These tests run in turn on the same text, so a later match overwrites the
                     ' colour set by an earlier one.
-                    ik = (InStr(sknd, "#"))
+                    ik = InStr(sknd, "#")
                     ' With '#' the digits start at offset 1: "#FF8000" gives 255, 128, 0. A shorter
                     ' text after '#' sets no colour.
                     If ik >= 1 And sknd.Length >= 7 Then
@@ -220,7 +220,7 @@ Public Class Form12
                         b = "&H" + sknd.Substring(5, 2)
                         TextBox.SelectionColor = Color.FromArgb(r, g, b)
                     End If
-                    ik = (InStr(sknd, " "))
+                    ik = InStr(sknd, " ")
                     ' Decimal values split on single spaces, such as "255 128 0"; each must be
                     ' below 256.
                     If ik >= 1 Then
@@ -377,7 +377,7 @@ Public Class Form12
                 End If
                 If RadioButton5.Checked = True Then
                     sknd = TextBox4.Text
-                    ik = (InStr(sknd, "RGB"))
+                    ik = InStr(sknd, "RGB")
                     If ik >= 1 Then
                         MsgBox("RGBの値を、２５５以下の数値を用いて指定してください。例えば、255,0,0 ")
                         Exit Sub
@@ -388,14 +388,14 @@ Public Class Form12
                         b = "&H" + sknd.Substring(4, 2)
                         TextBox.SelectionColor = Color.FromArgb(r, g, b)
                     End If
-                    ik = (InStr(sknd, "#"))
+                    ik = InStr(sknd, "#")
                     If ik >= 1 And sknd.Length >= 7 Then
                         r = "&H" + sknd.Substring(1, 2)
                         g = "&H" + sknd.Substring(3, 2)
                         b = "&H" + sknd.Substring(5, 2)
                         TextBox.SelectionColor = Color.FromArgb(r, g, b)
                     End If
-                    ik = (InStr(sknd, " "))
+                    ik = InStr(sknd, " ")
                     If ik >= 1 Then
                         strTO = Split(sknd, " ")
                         If strTO(0) >= 256 Then

@@ -361,11 +361,11 @@ Public Class Form16
         ' previous step left, so the steps cannot be reordered.
         If RadioButton1.Checked = True Then
             Fromtotxts()
-            foto = Replace((foto), "Index.txt", "Memo.txt")
-            fofrom = Replace((fofrom), "Index.txt", "Memo.txt")
+            foto = Replace(foto, "Index.txt", "Memo.txt")
+            fofrom = Replace(fofrom, "Index.txt", "Memo.txt")
             Fromtotxts()
-            foto = Replace((foto), "Memo.txt", "Text.txt")
-            fofrom = Replace((fofrom), "Memo.txt", "Text.txt")
+            foto = Replace(foto, "Memo.txt", "Text.txt")
+            fofrom = Replace(fofrom, "Memo.txt", "Text.txt")
             Fromtotxts()
             ' Source page k is copied as target page k + noto under the target book's name prefix,
             ' keeping the source extension. For example, "_3.pdf" with noto = 10 becomes
@@ -379,17 +379,17 @@ Public Class Form16
                 Dim dsp3() As String = Split(namto, "_")
                 typeto = dsp4(1)
                 c1 = Label12.Text & "\" & dsp3(0) & "_" & jx & "." & typeto
-                System.IO.File.Copy((fromfile(i2)), (c1), True)
+                System.IO.File.Copy(fromfile(i2), c1, True)
             Next
             Label11.Visible = True
         End If
         If RadioButton2.Checked = True Then
             Fromtotxts2()
-            foto = Replace((foto), "Index.txt", "Memo.txt")
-            fofrom = Replace((fofrom), "Index.txt", "Memo.txt")
+            foto = Replace(foto, "Index.txt", "Memo.txt")
+            fofrom = Replace(fofrom, "Index.txt", "Memo.txt")
             Fromtotxts2()
-            foto = Replace((foto), "Memo.txt", "Text.txt")
-            fofrom = Replace((fofrom), "Memo.txt", "Text.txt")
+            foto = Replace(foto, "Memo.txt", "Text.txt")
+            fofrom = Replace(fofrom, "Memo.txt", "Text.txt")
             Fromtotxts2()
             ' TextBox3 must hold a whole number from 0 to noto: the page after which the new pages
             ' go.
@@ -422,7 +422,7 @@ Public Class Form16
                 Dim dsp2() As String = Split(namto, "_")
                 typeto = dsp4(1)
                 c1 = Label12.Text & "\" & dsp2(0) & "_" & jx & "." & typeto
-                System.IO.File.Copy((fromfile(i2)), (c1), True)
+                System.IO.File.Copy(fromfile(i2), c1, True)
             Next
         End If
         Label11.Visible = True
@@ -461,7 +461,7 @@ Public Class Form16
             ' Rejoining puts "&" after every field, so a line already ending in "&" would end in
             ' "&&". For example, "3&title&" becomes "11&title&&" and then "11&title&". Empty
             ' fields inside the line are collapsed as well.
-            commandLine3 = Replace((commandLine3), "&&", "&")
+            commandLine3 = Replace(commandLine3, "&&", "&")
             datard2(di2) = commandLine3
             di2 = di2 + 1
         Loop
@@ -506,7 +506,7 @@ Public Class Form16
                     For j2 = 0 To c6 - 1
                         commandLine3 = commandLine3 & dspx(j2) & "&"
                     Next
-                    commandLine3 = Replace((commandLine3), "&&", "&")
+                    commandLine3 = Replace(commandLine3, "&&", "&")
                     datard2(di2 + nofrom) = commandLine3
                     di2 = di2 + 1
                 End If
@@ -525,7 +525,7 @@ Public Class Form16
             For j2 = 0 To c6 - 1
                 commandLine3 = commandLine3 & dspx(j2) & "&"
             Next
-            commandLine3 = Replace((commandLine3), "&&", "&")
+            commandLine3 = Replace(commandLine3, "&&", "&")
             datard2(di3 + jrename1) = commandLine3
             di3 = di3 + 1
         Loop

@@ -214,7 +214,7 @@ Public Class Form18
 
             End If
             If RadioButton5.Checked = True Then
-                Label10.Text = (e.Node.FullPath)
+                Label10.Text = e.Node.FullPath
 
             End If
 
@@ -529,7 +529,7 @@ Public Class Form18
                     namin(ic) = selectfo + "\" + stb(0)
                     namout(ic) = selectfo + "\" + stb(1)
                     namout1(ic) = stb(0)
-                    namout2(ic) = (namnew)
+                    namout2(ic) = namnew
                     ic = ic + 1
 
                 Loop
@@ -690,7 +690,7 @@ Public Class Form18
                     ' target is the original name. The checks below then test the swapped pair the
                     ' same way rename does.
                     namout2(ic) = stb(0)
-                    namout1(ic) = (namnew)
+                    namout1(ic) = namnew
 
                     ic = ic + 1
 
