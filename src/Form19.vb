@@ -723,9 +723,6 @@ Public Class Form19
                                 foname2s(ib3) = foname2s(ib3 - 1)
                             Next ib3
                             foname2s(ib2 + 1) = ib1
-                            For i = 1 To od4
-                                k = foname2s(i)
-                            Next i
                             Exit For
                         End If
                     End If
@@ -738,9 +735,6 @@ Public Class Form19
                                 foname2s(ib3) = foname2s(ib3 - 1)
                             Next ib3
                             foname2s(ib2 + 1) = ib1
-                            For i = 1 To od4
-                                k = foname2s(i)
-                            Next i
                             Exit For
                         End If
                     End If
@@ -750,9 +744,6 @@ Public Class Form19
                                 foname2s(ib3) = foname2s(ib3 - 1)
                             Next ib3
                             foname2s(ib2) = ib1
-                            For i = 1 To od4
-                                k = foname2s(i)
-                            Next i
                         End If
                     End If
                 End If
