@@ -249,7 +249,6 @@ Public Class Form11
         Dim ss As String, i As Integer
         Dim noc As Integer
         Dim noh As Integer
-        Dim hitFo As String
 
         checkIndex = selectfo & "\" & EBnam & "_Index.txt"
 
@@ -283,8 +282,7 @@ Public Class Form11
         FileStream3.Close()
 
         '検索
-        Dim str As String, stb() As String
-        ReDim stb(100)
+        Dim str As String
 
         str = EBnam & strIndex & strText & strMemo
         str = Replace(str, "&", "")
@@ -303,7 +301,6 @@ Public Class Form11
 
         Next
         If noh > 0 Then
-            hitFo = selectfo & "," & EBnam
 
 
             If RadioButton1.Checked = True And noh = nokey Then

@@ -290,8 +290,6 @@ Public Class Form18
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim ip(10000) As Integer
-
         Dim ica, icb1 As Integer
 
 
@@ -348,10 +346,6 @@ Public Class Form18
 
             Dim nfolder As String
             Dim nfolder2 As String
-
-            For ica = 0 To ic - 1
-                ip(ica) = 0
-            Next
 
             ' The rename button is shown only when every old name exists and no new name exists,
             ' so these names carry no ん marker. In restore mode the two columns are already

@@ -479,7 +479,6 @@ Public Class Form19
             selectfo2 = Label6.Text
         End If
         Dim ibc1 As Integer
-        Dim aryx() As String
         Dim nx As Integer
         Dim ix As Integer
         Dim x As Integer
@@ -487,13 +486,8 @@ Public Class Form19
         Dim psx As String
         Dim newfile As String
         Dim fic As Integer
-        Dim jx As Integer
-        Dim lastnam As String
         ' The source book's path without its list suffix; instr2 keeps the list of books.
         Dim fromnam As String
-        aryx = Split(instr2, "\")
-        jx = UBound(aryx)
-        lastnam = aryx(jx)
         Dim wary() As String
         wary = Split(selectfo2, "\")
         nx = UBound(wary)
@@ -536,7 +530,6 @@ Public Class Form19
             Dim StreamWriter1 As New StreamWriter(Indexnam1, True, System.Text.Encoding.GetEncoding("shift_jis"))
             Dim StreamWriter2 As New StreamWriter(Kaisetunam1, True, System.Text.Encoding.GetEncoding("shift_jis"))
             Dim StreamWriter3 As New StreamWriter(Memonam1, True, System.Text.Encoding.GetEncoding("shift_jis"))
-            aryx = Split(instr5, ",")
             ibc1 = 1
 
             FullPathIndex = fromnam & "_Index.txt"
@@ -648,7 +641,6 @@ Public Class Form19
     Private Sub OrderFile2(ByVal FolderPath As String)
         Dim foname0() As String
         Dim foname00() As String
-        Dim foname1(10000) As String
         Dim foname2s(10000) As String
         Dim foname2t(1000) As String
         Dim nihl As Integer
@@ -675,7 +667,6 @@ Public Class Form19
         Dim oi As Integer
         Dim op As Integer
         Dim instrstartpaga As String
-        Dim oDir As System.IO.DirectoryInfo
         Dim foname(10000) As String
         Dim kaisetu(10000) As String
         Dim memo(10000) As String
@@ -692,7 +683,6 @@ Public Class Form19
             s = Split(ss(0), "_")
             foname2t(tonum1) = s(0)
             PITI(tonum1) = Integer.Parse(s(1))
-            foname1(tonum1) = ss(1)
             foname2s(tonum1) = tonum1
             tonum1 = tonum1 + 1
         Loop
@@ -815,7 +805,6 @@ Public Class Form19
         Dim mypath As String
         Dim pp1 As String
         Dim nowname As String
-        Dim ssk() As String
         Dim pp2 As String
         Dim pp3 As String
         Dim extnam As String
@@ -824,9 +813,7 @@ Public Class Form19
         ' new numbers reuse names still held by other pages. For example, when a new page goes to
         ' position 2, book_3 must become book_2 while book_2 becomes book_3, and File.Move throws
         ' when the destination name already exists.
-        oDir = New System.IO.DirectoryInfo(Foldername & "\")
         mypath = "\tenpofile"
-        ssk = Split(Label6.Text, "\")
         newfile = ""
         Orignam = Foldername & "\" & EBname & "_Orig.txt"
         For op = 1 To od4

@@ -277,7 +277,6 @@ Partial Public Class Form2
                              MessageBoxDefaultButton.Button2)
             If msgVal = MsgBoxResult.Yes Then
                 ChCode = ListBox3.Text
-                Dim msg As String = "目次,テキスト,メモ"
                 ' All three flags are set so every file is rewritten in the new encoding, not only
                 ' the edited ones.
                 noinput1 = 1
