@@ -145,8 +145,8 @@ Partial Public Class Form2
                         End If
                         ' A line break becomes "&", so each written record stays on one line of
                         ' the file and the breaks turn into field separators.
-                        t = Replace(t, Chr(13), "&")
-                        t = Replace(t, Chr(10), "&")
+                        t = Replace(t, vbCr, "&")
+                        t = Replace(t, vbLf, "&")
                         ' Each pass replaces non-overlapping pairs, so two passes bring a run of
                         ' up to four ampersands down to one. "Title" CR LF "More" goes to
                         ' "Title&&More", then "Title&More".
@@ -171,8 +171,8 @@ Partial Public Class Form2
                         Else
                             t = TextText(ic) & "&"
                         End If
-                        t = Replace(t, Chr(13), "&")
-                        t = Replace(t, Chr(10), "&")
+                        t = Replace(t, vbCr, "&")
+                        t = Replace(t, vbLf, "&")
                         t = Replace(t, "&&", "&")
                         t = Replace(t, "&&", "&")
                         t = Replace(t, s, strC)
@@ -190,8 +190,8 @@ Partial Public Class Form2
                         Else
                             u = TextMemo(ic) & "&"
                         End If
-                        u = Replace(u, Chr(13), "&")
-                        u = Replace(u, Chr(10), "&")
+                        u = Replace(u, vbCr, "&")
+                        u = Replace(u, vbLf, "&")
                         u = Replace(u, "&&", "&")
                         u = Replace(u, "&&", "&")
                         u = Replace(u, s, strC)
@@ -380,8 +380,8 @@ Partial Public Class Form2
                     Else
                         t = TextIndex(ic) & "&"
                     End If
-                    t = Replace(t, Chr(13), "&")
-                    t = Replace(t, Chr(10), "&")
+                    t = Replace(t, vbCr, "&")
+                    t = Replace(t, vbLf, "&")
                     t = Replace(t, "&&", "&")
                     t = Replace(t, "&&", "&")
                     t = Replace(t, s, strC)
@@ -399,8 +399,8 @@ Partial Public Class Form2
                     Else
                         t = TextText(ic) & "&"
                     End If
-                    t = Replace(t, Chr(13), "&")
-                    t = Replace(t, Chr(10), "&")
+                    t = Replace(t, vbCr, "&")
+                    t = Replace(t, vbLf, "&")
                     t = Replace(t, "&&", "&")
                     t = Replace(t, "&&", "&")
                     t = Replace(t, s, strC)
@@ -418,8 +418,8 @@ Partial Public Class Form2
                     Else
                         u = TextMemo(ic) & "&"
                     End If
-                    u = Replace(u, Chr(13), "&")
-                    u = Replace(u, Chr(10), "&")
+                    u = Replace(u, vbCr, "&")
+                    u = Replace(u, vbLf, "&")
                     u = Replace(u, "&&", "&")
                     u = Replace(u, "&&", "&")
                     u = Replace(u, s, strC)
